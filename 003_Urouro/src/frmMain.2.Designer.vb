@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Public WithEvents mn3opt As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn3optサウンド設定Dlg表示 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn9help As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn9helpバージョン情報 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mn3optオプション設定Dlg表示 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TimEventOn As System.Windows.Forms.Timer
+    Public WithEvents mn1game As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents zz9758 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents zz6325 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mn1gameこのアプリを終了 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents zz7563 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mn3opt色とフォントの設定 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn3optゲーム用カード型を設定 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents zz4769 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mn3optユーザーカードの編集 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn9help使用方法アプリ専用 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents zz1002 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mn9help使用方法Webブラウザ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents zz4512 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents pct文字画像用 As System.Windows.Forms.PictureBox
+    Public WithEvents pct現在のカード As System.Windows.Forms.PictureBox
+    Public WithEvents mn1gamミックスモードの設定 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mn1gam基本モードDo_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gam基本モードDo_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gam基本モードDo_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gam基本モードDo_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gam基本モードDo_5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gam基本モードDo_6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gam基本モードDo_7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gam基本モードDo_8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mn1gamカード枚数Do_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gamカード枚数Do_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gamカード枚数Do_5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gamカード枚数Do_6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn1gamカード枚数Do_7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mn5背景画像 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents zz4758 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnaaa探すカードを変更 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mn5背景画像のファイルを設定 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mn5背景画像の動かし方 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mn1gamゲームを開始 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mn1gamゲームストップ As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -5,9 +5,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
 
 #Region "カード型編集"
 
-	Private Const cユーザー$ = "ユーザー"
 
-	Private Const cUser2形% = 11
 
 
 	Friend Function aaゲームカード型リージョンを作る( _

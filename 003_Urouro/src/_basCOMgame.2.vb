@@ -184,10 +184,10 @@ Partial Module 五basCOMgame
         Try
 
 
-            Dim GGGG As System.Drawing.Graphics = System.Drawing.Graphics.FromHdc(GDIHDC)
+            Dim GGGG As System.Drawing.Graphics = GraphicsFromHdc(GDIHDC)
 
             If Not GGGG Is Nothing Then
-                Dim FFFF As System.Drawing.Font = System.Drawing.Font.FromHfont(GDIFont)
+                Dim FFFF As System.Drawing.Font = FontFromHfont(GDIFont)
 
                 If Not FFFF Is Nothing Then
                     Dim 文字色 As New System.Drawing.SolidBrush(ⅩColor構造体_from_色値(テキストカラー))

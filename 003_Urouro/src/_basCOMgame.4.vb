@@ -336,7 +336,7 @@ Partial Module 五basCOMgame
         ' LTrim also removes spaces that were already leading: "##a" with "#" gives "a".
         wStr = LTrim(wStr)
     End Function
-    Public Function ⅩIniデーター文_RW(ByVal gcoプロパiniRD_gcoプロパiniWR As Integer, ByVal 名前 As String, ByVal 値 As String) As String
+    Public Function ⅩIniデーター文_RW(ByVal gcoプロパiniRD_gcoプロパiniWR As Integer, Optional ByVal 名前 As String = "", Optional ByVal 値 As String = "") As String
         Select Case gcoプロパiniRD_gcoプロパiniWR
             Case gcoプロパiniRD
                 ' A read matches 名前 as a case-sensitive prefix and returns everything after the

@@ -513,7 +513,7 @@ Public Function ⅩBmpMakeFromImage(ByVal Img As Image) As Int32
     Try
         Dim bmp As Bitmap = CType(img, Bitmap)
         ' The caller frees the returned handle with DeleteObject. 0 is returned on failure.
-        Return bmp.GetHbitmap()
+        Return HbitmapFromImage(bmp)
     Catch ex As Exception
         MsgBox(ex.ToString)
     End Try

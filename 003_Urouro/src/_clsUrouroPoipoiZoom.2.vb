@@ -3,7 +3,6 @@ Option Explicit On
 
 Partial Public Class 五clsUrouroPoipoiZoom
 
-    Private Const cズームサイズ倍数MAX As Single = 1.5F
 
     Friend Function aaゲームの開始() As Boolean
         Const cキャラ総数 As Integer = 20

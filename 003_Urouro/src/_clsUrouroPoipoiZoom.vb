@@ -3,8 +3,6 @@ Partial Public Class 五clsUrouroPoipoiZoom
     ''' <summary>
     ''' This is also the threshold for the delay in the speed-adjustment function.
     ''' </summary>
-    Private Const cズームサイズ倍数MAX As Single = 1.5!
-    Private m文字用フォントGDI数字用 As Integer
     Private cg As Integer
     Private ch As Integer
 
@@ -34,7 +32,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
                     g.FillRectangle(br, 0, 0, .Image.Width, .Image.Height)
                 End If
 
-                Dim HDCTMP As Integer = g.GetHdc
+                Dim HDCTMP As Integer = GetDC(.Image)
                 If Not HDCTMP = 0 Then
 
                     Dim szik As Integer
@@ -62,7 +60,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
                         End If
                     End With
 
-                    g.ReleaseHdc(HDCTMP)
+                    ReleaseDC(0, HDCTMP)
                 End If
 
                 g.Dispose()

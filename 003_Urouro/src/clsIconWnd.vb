@@ -66,7 +66,7 @@ Public Class 五clsIconShowBox
     ' =================================================================
     ' ファイル名をラベルにセット&ラベルから得る
     ' =================================================================
-    Friend Function FileLabelGetSet(ByRef Get1_Set2 As Integer, ByRef rPathWithIndex As String, ByRef rwlblFile As Label) As String
+    Friend Function FileLabelGetSet(ByRef Get1_Set2 As Integer, Optional ByRef rPathWithIndex As String = "", Optional ByRef rwlblFile As Label = Nothing) As String
         Try
             ' 1 reads the full string stored in Tag. 2 sets the label: "" clears it, and "*" uses
             ' the current selection.

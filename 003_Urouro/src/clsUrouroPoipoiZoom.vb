@@ -233,7 +233,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
 
                 f = New Font(name, size, style)
 
-                m文字用フォントGDI文字用 = f.ToHfont  'Font.ToHFontメソッドの使用
+                m文字用フォントGDI文字用 = HfontFromFont(f)  'Font.ToHFontメソッドの使用
 
                 '文字の大きさ調整
                 Dim f2 As Font
@@ -247,7 +247,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
                 ' Digit font size, e.g. 96 * 1.1 = 105.6 for a listed font, otherwise 96 * 0.6 =
                 ' 57.6.
                 f2 = New Font(name, size, style)
-                m文字用フォントGDI数字用 = f2.ToHfont  'Font.ToHFontメソッドの使用
+                m文字用フォントGDI数字用 = HfontFromFont(f2)  'Font.ToHFontメソッドの使用
 
             Case 2 '破棄
                 ' The handles come from Font.ToHfont, so they must be freed with DeleteObject.
@@ -281,6 +281,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
             ' This bitmap must exist before GetHbitmap below, which converts pct文字画像用.Image.
             .pct文字画像用.Image = New Bitmap(300, 300)
             .pctメイン.Image = New Bitmap(2000, 1200)
+            .pct現在のカード.Image = New Bitmap(1000, 1000)
 
             ' Clone gives separate images, so drawing on one does not change the main picture or
             ' the other copy.
@@ -305,7 +306,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
 
         If m文字画像用BMP = Nothing Then
             Dim bmp As Bitmap = CType(frmMain.pct文字画像用.Image, Bitmap)
-            m文字画像用BMP = bmp.GetHbitmap
+            m文字画像用BMP = HbitmapFromImage(bmp)
         End If
 
 

@@ -147,12 +147,12 @@ Public Class frmDlgIconList
             Dim pf As New 五clsFileDlgPathMenu
             Dim wP As String = ""
             Dim wf() As String = {""}
-            If pf.ファイルダイアログ表示してファイルを選択(選択方法番号:=2, _
-                                        ファイルダイアログタイトル:="複数のアイコンファイルを読出し　　■■　選択ファイル群の数は、空きリストの数以下にしてください。■■", _
-                                        ファイルの種類と拡張子:="アイコンファイル (*.ico)|*.ico|実行ファイル (*.exe)|*.exe", _
-                                        初期選択フォルダ:=mアイコンファイルフォルダ履歴, _
-                                        rPath:=wP, _
-                                        FileNames:=wf _
+            If pf.ファイルダイアログ表示してファイルを選択(r一枚1_複数2:=2, _
+                                        rDlgタイトル:="複数のアイコンファイルを読出し　　■■　選択ファイル群の数は、空きリストの数以下にしてください。■■", _
+                                        rフィルタ:="アイコンファイル (*.ico)|*.ico|実行ファイル (*.exe)|*.exe", _
+                                        rw前回使用フォルダ:=mアイコンファイルフォルダ履歴, _
+                                        w選択フルパス:=wP, _
+                                        w選択ファイルフルパス_0_Ubound:=wf _
                                        ) Then
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
                 Ⅹ文配列をゼロベースから壱ベースにする(wf)
@@ -261,12 +261,12 @@ Public Class frmDlgIconList
         Try
             Select Case op
                 Case gcPropGet
-                    Return BoxICO(, , , , True)
+                    Return BoxICO.CurListIndex(, , , , True)
                 Case gcPropLet
                     If (v < 0) Or (v > ListCount) Then Exit Function
                     With BoxICO
                         Dim wOnlineIndex As Integer = CurListIndex()
-                        .Item(pico, picoCur, lbl, , True) = v
+                        .CurListIndex(pico, picoCur, lbl, , True) = v
                         picoCur.Visible = (CurListIndex > 0)
                         Return v
                     End With

@@ -87,7 +87,7 @@ Public Class frmDlg背景画像ユラユラ
 
             ' Aligns the show-image list, enabled states and colour panel with the current setting
             ' before the user interacts.
-            Call イベントgAppEventMaker_MakeEventゲーム背景画像の表示ONOFF(pゲーム背景画像を表示BOOL)
+            Call イベントgAppEventMaker_MakeEventゲーム背景画像の表示ONOFF(gmアプリ固有クラス.pゲーム背景画像を表示BOOL)
             '*********************************************************
 
         Else
@@ -130,7 +130,7 @@ Public Class frmDlg背景画像ユラユラ
     '*
     '*************************************
     Private Sub frmDlg背景画像ユラユラ_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Disposed
-        aa背景画像ユラユラ設定Dlg_Load_1_Disposed_2(2, Nothing) ''☆クラス内にのみ存在している編集用変数をクリアする
+        gmアプリ固有クラス.aa背景画像ユラユラ設定Dlg_Load_1_Disposed_2(2, Nothing) ''☆クラス内にのみ存在している編集用変数をクリアする
     End Sub
 
     Private Sub pnlColorBox_VisibleChanged(sender As Object, e As EventArgs) Handles pnlColorBox.VisibleChanged

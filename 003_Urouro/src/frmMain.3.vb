@@ -334,7 +334,7 @@ Partial Public Class frmMain
                 bmc = mICONImage
                 ' GetHbitmap creates a new GDI bitmap handle that must be released with
                 ' DeleteObject. Ops 3 and 4 do that before the handle is replaced or dropped.
-                mmpctICON_GDIBMP = bmc.GetHbitmap()
+                mmpctICON_GDIBMP = HbitmapFromImage(bmc)
 
             Case 2
                 五basCOMgame.gggbol = ⅩImage_Copy_or_Clone(pct.Image, mICONImage)
@@ -354,7 +354,7 @@ Partial Public Class frmMain
 
                 Dim b As Bitmap
                 b = mICONImage
-                mmpctICON_GDIBMP = b.GetHbitmap()
+                mmpctICON_GDIBMP = HbitmapFromImage(b)
 
             Case 4
                 If mmpctICON_GDIBMP <> 0 Then
@@ -397,7 +397,7 @@ Partial Public Class frmMain
                 End If
                 Dim bmc As Bitmap
                 bmc = mICONImage
-                mmpctICON_GDIBMP = bmc.GetHbitmap()
+                mmpctICON_GDIBMP = HbitmapFromImage(bmc)
                 Dim i As Int32
                 ' Runs the op 2 branch with the same picture box before jsW is set, so op 4 will
                 ' later save the result.

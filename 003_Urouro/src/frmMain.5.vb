@@ -56,7 +56,7 @@ Partial Public Class frmMain
                         Dim double基本位置X = Me.ClientRectangle.Width
                         Dim double基本位置Y = Me.ClientRectangle.Height
 
-                        Dim dblX = CInt(CSng(s位置データー \ 10000 / 10000) * double基本位置X)
+                        Dim dblX = CInt(CSng((s位置データー \ 10000) / 10000) * double基本位置X)
                         Dim dblY = CInt(CSng((s位置データー Mod 10000) / 10000) * double基本位置Y)
 
                         Dim defX As Integer

@@ -1,0 +1,51 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts Urouro's main window the way the program does (the default instance of frmMain, whose
+''' Load runs the whole start), from default settings unless asked to keep them, and closes it.
+''' </summary>
+Public Class Urouro起動
+    Implements IDisposable
+
+    Public ReadOnly f As frmMain
+
+    Public Sub New(Optional ByVal r設定を残す As Boolean = False)
+        If Not r設定を残す Then IO.File.Delete(五basゲーム専用共有.GMCOMアプリフォルダ("\") & "ウロウロ.ini")
+        五basゲーム専用共有.gAppEventMaker = Nothing
+        f = Global.Urouro.My.MyProject.Forms.frmMain
+        f.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public ReadOnly Property ゲーム As 五clsUrouroPoipoiZoom
+        Get
+            Return f.ooウロウロ
+        End Get
+    End Property
+
+    ''' <summary>Starts a game from the menu and runs the check while its loop is going; then stops it.</summary>
+    Public Sub ゲーム中に(ByVal r確認 As Action, Optional ByVal r待ち As Integer = 600)
+        Dim err As Exception = Nothing
+        Dim t As New Timer With {.Interval = r待ち}
+        AddHandler t.Tick, Sub()
+                               t.Stop()
+                               Try
+                                   r確認()
+                               Catch ex As Exception
+                                   err = ex
+                               End Try
+                               ゲーム.aaゲームの停止()
+                           End Sub
+        t.Start()
+        f.mn1gamゲームを開始.PerformClick()
+        t.Dispose()
+        If err IsNot Nothing Then Throw New Exception(err.Message, err)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        f.Close()
+        f.Dispose()
+        Application.DoEvents()
+    End Sub
+
+End Class

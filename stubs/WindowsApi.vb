@@ -440,9 +440,11 @@ Partial Module 五basCOMgame
         Dim dc As GdiDC = GdiDCOf(hdc), c As Color
         If dc Is Nothing Then Return 0
         If Not GdiBrushColor(hBrush, c) Then Return 1
+        Dim r As Rectangle = GdiRect(lpRect)
+        If r.Width < 1 OrElse r.Height < 1 Then Return 1
         Using g As Graphics = GdiGraphics(dc), br As New SolidBrush(c)
             If g Is Nothing Then Return 0
-            g.FillRectangle(br, GdiRect(lpRect))
+            g.FillRectangle(br, r)
         End Using
         Return 1
     End Function
@@ -482,6 +484,7 @@ Partial Module 五basCOMgame
     Private Function GdiShape(ByVal hdc As Long, ByVal r As Rectangle, ByVal ellipse As Boolean) As Integer
         Dim dc As GdiDC = GdiDCOf(hdc), c As Color
         If dc Is Nothing Then Return 0
+        If r.Width < 2 OrElse r.Height < 2 Then Return 1
         Using g As Graphics = GdiGraphics(dc), pen As Pen = GdiPenOf(dc)
             If g Is Nothing Then Return 0
             If GdiBrushColor(dc.Brush, c) Then
@@ -490,30 +493,36 @@ Partial Module 五basCOMgame
                 End Using
             End If
             If pen IsNot Nothing Then
-                Dim w As Integer = CInt(pen.Width)
+                Dim w As Integer = Math.Min(CInt(pen.Width), Math.Min(r.Width, r.Height) - 1)
                 Dim rr As New Rectangle(r.X + w \ 2, r.Y + w \ 2, r.Width - w, r.Height - w)
                 If ellipse Then g.DrawEllipse(pen, rr) Else g.DrawRectangle(pen, rr)
             End If
         End Using
         Return 1
     End Function
+    ''' <summary>The box of two corners in either order, as GDI takes them.</summary>
+    Private Function GdiBox(ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Rectangle
+        Return Rectangle.FromLTRB(Math.Min(X1, X2), Math.Min(Y1, Y2), Math.Max(X1, X2), Math.Max(Y1, Y2))
+    End Function
     Public Function RectangleGDI32(ByVal hdc As Long, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Integer
-        Return GdiShape(hdc, Rectangle.FromLTRB(X1, Y1, X2, Y2), False)
+        Return GdiShape(hdc, GdiBox(X1, Y1, X2, Y2), False)
     End Function
     Public Function Ellipse(ByVal hdc As Long, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Integer
-        Return GdiShape(hdc, Rectangle.FromLTRB(X1, Y1, X2, Y2), True)
+        Return GdiShape(hdc, GdiBox(X1, Y1, X2, Y2), True)
     End Function
     ''' <summary>An arc of the ellipse in the box, counterclockwise from the start radial to the end radial (a whole ellipse when they meet).</summary>
     Public Function Arc(ByVal hdc As Long, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer, ByVal X3 As Integer, ByVal Y3 As Integer, ByVal X4 As Integer, ByVal Y4 As Integer) As Integer
         Dim dc As GdiDC = GdiDCOf(hdc)
-        If dc Is Nothing OrElse X2 = X1 OrElse Y2 = Y1 Then Return 0
+        If dc Is Nothing Then Return 0
+        Dim box As Rectangle = GdiBox(X1, Y1, X2, Y2)
+        If box.Width < 2 OrElse box.Height < 2 Then Return 1
         Dim cx As Double = (X1 + X2) / 2, cy As Double = (Y1 + Y2) / 2
         Dim a1 As Double = Math.Atan2(Y3 - cy, X3 - cx) * 180 / Math.PI
         Dim a2 As Double = Math.Atan2(Y4 - cy, X4 - cx) * 180 / Math.PI
         Dim sweep As Double = ((a1 - a2) Mod 360 + 360) Mod 360
         If sweep = 0 Then sweep = 360
         Using g As Graphics = GdiGraphics(dc), pen As Pen = GdiPenOf(dc)
-            If g IsNot Nothing AndAlso pen IsNot Nothing Then g.DrawArc(pen, Rectangle.FromLTRB(X1, Y1, X2, Y2), CSng(a1), CSng(-sweep))
+            If g IsNot Nothing AndAlso pen IsNot Nothing Then g.DrawArc(pen, box, CSng(a1), CSng(-sweep))
         End Using
         Return 1
     End Function

@@ -46,8 +46,8 @@ Partial Public Class 五clsUrouroPoipoiZoom
 
 		Dim pp() As POINTAPI = New POINTAPI(0) {}, ub%
 		' The size is rounded down to an even number, e.g. 101 * 1.04 = 105.04 → 105 → 104.
-		Dim cw As Integer = rPRE画幅 * wカード型倍数 : cw = cw \ 2 * 2
-		Dim ch As Integer = rPRE画高 * wカード型倍数 : ch = ch \ 2 * 2
+		Dim cw As Integer = rPRE画幅 * wカード型倍数 : cw = (cw \ 2) * 2
+		Dim ch As Integer = rPRE画高 * wカード型倍数 : ch = (ch \ 2) * 2
 		' The line width is at least 2 and otherwise grows with cw + ch.
 		wフレームライン幅 = Math.Max(2!, (cw + ch) * pカードサイズ枠の太さ実効値_現在())
 		Dim fwd% = Math.Max(2, wフレームライン幅)

@@ -499,7 +499,7 @@ Public Class 五clsColorSetUa
         With mPCB
             Dim g As System.Drawing.Graphics = Graphics.FromImage(.Image)
             If g IsNot Nothing Then
-                Dim hDC As IntPtr = g.GetHdc()
+                Dim hDC As IntPtr = GetDC(.Image)
                 If hDC <> IntPtr.Zero Then
                     ' When zz選択枠をセット has just run from a strip redraw, an unforced redraw is
                     ' skipped once and the flag is cleared. Resizing, full refreshes and
@@ -510,7 +510,7 @@ Public Class 五clsColorSetUa
                     Else
                         zzCboxReDrawDo = zzDrawMain(CInt(hDC))
                     End If
-                    g.ReleaseHdc(hDC)
+                    ReleaseDC(0, hDC)
 
                     .Refresh()
 
@@ -1531,7 +1531,7 @@ sub4_Moving_to_描画終了:
             If hdc = 0 Then
                 MakeHDC = True
                 g = Graphics.FromImage(mPCB.Image)
-                If g IsNot Nothing Then hdc = CInt(g.GetHdc())
+                If g IsNot Nothing Then hdc = GetDC(mPCB.Image)
             End If
 
             If hdc <> 0 Then
@@ -1589,7 +1589,7 @@ sub4_Moving_to_描画終了:
             If MakeHDC Then
                 If g IsNot Nothing Then
                     If hdc <> 0 Then
-                        g.ReleaseHdc(CType(hdc, IntPtr))
+                        ReleaseDC(0, hdc)
                     End If
                     g.Flush()
 
@@ -1612,7 +1612,7 @@ sub4_Moving_to_描画終了:
 
             If g IsNot Nothing Then
                 If hdc <> 0 Then
-                    g.ReleaseHdc(CType(hdc, IntPtr))
+                    ReleaseDC(0, hdc)
                 End If
                 hdc = 0
             End If
@@ -1629,11 +1629,11 @@ sub4_Moving_to_描画終了:
         Dim FlgReturn As Boolean = False
         Dim g As System.Drawing.Graphics = Graphics.FromImage(mPCB.Image)
         If g IsNot Nothing Then
-            Dim hdc As IntPtr = g.GetHdc()
+            Dim hdc As IntPtr = GetDC(mPCB.Image)
             If hdc <> IntPtr.Zero Then
                 FlgReturn = zzBtnDraw(CInt(hdc), Up状態, ボタンID, CboxCurColor, Not CboxEnabled)
 
-                g.ReleaseHdc(hdc)
+                ReleaseDC(0, hdc)
 
             End If
             g.Flush()

@@ -232,7 +232,7 @@ Public Class 五clsCellListBox
         Dim gr As Graphics = Graphics.FromImage(img)
         Dim hDC, hBRUSH As Int32
         If gr IsNot Nothing Then
-            hDC = gr.GetHdc
+            hDC = GetDC(img)
             If hDC Then
                 hBRUSH = CreateSolidBrush(色)       'ブラシ
 
@@ -250,7 +250,7 @@ Public Class 五clsCellListBox
                 End If
 
                 ' The HDC must be released before the Graphics is disposed or used again.
-                gr.ReleaseHdc(CType(hDC, IntPtr))
+                ReleaseDC(0, hDC)
             End If
             gr.Dispose()
         End If

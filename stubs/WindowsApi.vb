@@ -347,6 +347,12 @@ Partial Module 五basCOMgame
         If b Is Nothing Then Return 0
         Return GdiAdd(New GdiDC With {.Bmp = b, .Brush = gdiStock(0), .Pen = gdiStock(7)})
     End Function
+    ''' <summary>Stands where the code narrowed Graphics.GetHdc() to Integer: a small handle for that HDC, released with g.ReleaseHdc().</summary>
+    Public Function HdcFromGraphics(ByVal g As Graphics) As Integer
+        Dim h As Long = g.GetHdc().ToInt64()
+        If GdiDCOf(h) Is Nothing Then Return 0
+        Return gdiForeign(h)
+    End Function
     Public Function ReleaseDC(ByVal hWnd As Long, ByVal hdc As Long) As Integer
         Return DeleteDC(hdc)
     End Function
@@ -693,6 +699,23 @@ Partial Module 五basCOMgame
         Dim c As Control = Control.FromHandle(New IntPtr(hWnd))
         If c Is Nothing Then Return 0
         c.Update()
+        Return 1
+    End Function
+    ''' <summary>Marks the region (all of the window for 0) and the child windows under it for repainting.</summary>
+    Public Function InvalidateRgn(ByVal hWnd As Long, ByVal hRgn As Long, ByVal bErase As Integer) As Integer
+        Dim c As Control = Control.FromHandle(New IntPtr(hWnd))
+        If c Is Nothing Then Return 0
+        Dim r As Region = GdiRgnOf(hRgn)
+        If r Is Nothing Then c.Invalidate(True) Else c.Invalidate(r, True)
+        Return 1
+    End Function
+    ''' <summary>hWndInsertAfter 0 (HWND_TOP) brings the window to the front; flag 1 keeps the size and flag 2 the place.</summary>
+    Public Function SetWindowPos(ByVal hWnd As Long, ByVal hWndInsertAfter As Long, ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
+        Dim c As Control = Control.FromHandle(New IntPtr(hWnd))
+        If c Is Nothing Then Return 0
+        If hWndInsertAfter = 0 Then c.BringToFront()
+        If (wFlags And 2) = 0 Then c.Location = New Point(X, Y)
+        If (wFlags And 1) = 0 Then c.Size = New Size(cx, cy)
         Return 1
     End Function
     ''' <summary>Takes the rectangle out of the window's pending repaint: the window is not repainted over it.</summary>

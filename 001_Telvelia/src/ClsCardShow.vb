@@ -144,7 +144,7 @@ Friend Class ClsCardShow
         Dim wBmpWD As Integer = 400
         Dim wBmpHT As Integer = 400
         Dim wBmp As New Bitmap(frmMain.pct作業用.Image, wBmpWD * 3, CInt(wBmpHT * 1.5))
-        Dim 現在のカードBMP As Integer = CInt(wBmp.GetHbitmap())
+        Dim 現在のカードBMP As Integer = HbitmapFromImage(wBmp)
         wBmp.Dispose()
 
         With frmMain
@@ -381,7 +381,7 @@ Friend Class ClsCardShow
 
                                         DeleteObject(現在のカードBMP)
 
-                                        現在のカードBMP = CInt(pct1.GetHbitmap())
+                                        現在のカードBMP = HbitmapFromImage(pct1)
 
                                         pct1.Dispose()
 
@@ -605,6 +605,7 @@ StepLoopEnd:
         '
 
         gmカードショー複数モード = False
+        ppカードショー実行中 = False
         gmカードループ停止原因 = 0
         sttCardShow_DoLoop = 0
         If gm表示中_Dlgカードショー複数モード選択 Then frmDlgカードショー複数モード選択.ffShowTestStop()
@@ -2470,7 +2471,7 @@ Step999:
                     Dim bmpt As Integer
                     If Ⅹサイズ計算_受けに合わせて_送りをトリミング(frmwd, frmheight, bmpwid, bmphei, frmw, frmt, bmpw, bmpt) Then
 
-                        Dim myhbitmap As Integer = CInt(CType(myimage, System.Drawing.Bitmap).GetHbitmap())
+                        Dim myhbitmap As Integer = HbitmapFromImage(myimage)
                         If myhbitmap Then
 
                             Dim SelObj_WizardInst003Open As Integer

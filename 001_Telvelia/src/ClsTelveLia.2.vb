@@ -139,7 +139,7 @@ Partial Public Class ClsTelveLia
             Dim dr As Graphics = Graphics.FromImage(img)
             Dim hDCto As Integer
             If dr Is Nothing = False Then
-                hDCto = dr.GetHdc
+                hDCto = GetDC(img)
                 If hDCto Then
                     Dim wファイル幅 As Integer = zz外枠幅実寸()
                     Dim w_Idx As Integer = p現在のカード枚数
@@ -175,7 +175,7 @@ Partial Public Class ClsTelveLia
                             .DoDraw = False
                         End With
                     Next
-                    dr.ReleaseHdc(hDCto)
+                    ReleaseDC(0, hDCto)
                 End If
                 dr.Dispose()
             End If
@@ -236,13 +236,13 @@ Partial Public Class ClsTelveLia
                 Dim dr As Graphics = Graphics.FromImage(Curpct.Image)
                 Dim hDCto As Integer
                 If dr Is Nothing = False Then
-                    hDCto = dr.GetHdc
+                    hDCto = GetDC(Curpct.Image)
                     If hDCto Then
                         gggint = Ⅹ領域内をグラデーションカラーで描画(hDCto, mRGN描画, 4, cUser3形, mカード配列(wIDX).背景色, 0.8)
                         FrameRgn(hDCto, mRGN描画, wtype.枠ブラシ, zz外枠幅実寸(), zz外枠幅実寸())
                         gggint = SetRect(wRCdif, 0, 0, .Width, .Height)
                         gggbol = zzカード文字描画(hDCto, wRCdif, wIDX, -1)
-                        dr.ReleaseHdc(hDCto)
+                        ReleaseDC(0, hDCto)
                     End If
                     .Visible = True
                     If mヒットカード0 <> 0 And mヒットカード1 <> 0 Then
@@ -517,7 +517,7 @@ Label_EndCardSU:
                 End If
                 s現在のhFont = 0
                 Dim wFont As New Font(pフォント名, p現在のフォントサイズ, CType(IIf(p現在のフォントボールド, FontStyle.Bold, FontStyle.Regular), FontStyle))
-                s現在のhFont = CInt(wFont.ToHfont)
+                s現在のhFont = HfontFromFont(wFont)
             Case 2
                 zzフォント操作GDIfont = s現在のhFont
             Case 0

@@ -12,7 +12,6 @@ Partial Public Class ClsTelveLia
 
     '●カード枚数の型式
 
-    Private Const cUser1形 As Integer = 10
 
 
 #Region "カード枚数 部品"

@@ -292,9 +292,9 @@ Partial Public Class ClsTelveLia
     ''' Copies the defaults into slots 1 to 3 and returns them to the dialog.
     ''' </summary>
     Private Sub かなカナゲーム用カード型設定Dlg_カラーを規定値にリセットしなさい(ByRef wリスト背景色 As Integer, ByRef w選択色 As Integer, ByRef w図形外縁枠色 As Integer) Handles かなカナゲーム用カード型設定Dlg.カラーを規定値にリセットしなさい
-        Me.pかなカナゲーム用カード型を設定ダイアログの色(1) = Me.pかなカナゲーム用カード型を設定ダイアログの色定DEF(1)
-        Me.pかなカナゲーム用カード型を設定ダイアログの色(2) = Me.pかなカナゲーム用カード型を設定ダイアログの色定DEF(2)
-        Me.pかなカナゲーム用カード型を設定ダイアログの色(3) = Me.pかなカナゲーム用カード型を設定ダイアログの色定DEF(3)
+        Me.pかなカナゲーム用カード型を設定ダイアログの色(1) = Me.pかなカナゲーム用カード型を設定ダイアログの色DEF(1)
+        Me.pかなカナゲーム用カード型を設定ダイアログの色(2) = Me.pかなカナゲーム用カード型を設定ダイアログの色DEF(2)
+        Me.pかなカナゲーム用カード型を設定ダイアログの色(3) = Me.pかなカナゲーム用カード型を設定ダイアログの色DEF(3)
         wリスト背景色 = Me.pかなカナゲーム用カード型を設定ダイアログの色(1)
         w選択色 = Me.pかなカナゲーム用カード型を設定ダイアログの色(2)
         w図形外縁枠色 = Me.pかなカナゲーム用カード型を設定ダイアログの色(3)
@@ -304,7 +304,7 @@ Partial Public Class ClsTelveLia
         ' "Undo" is enabled only when some colour differs from the dialog's starting colours.
         ' "Reset" is enabled only when some colour differs from the defaults.
         w元に戻す = Not (Me.pかなカナゲーム用カード型を設定ダイアログの色(1) = rColor1stt And Me.pかなカナゲーム用カード型を設定ダイアログの色(2) = rColor2stt And Me.pかなカナゲーム用カード型を設定ダイアログの色(3) = rColor3stt)
-        w規定値にリセット = Not (Me.pかなカナゲーム用カード型を設定ダイアログの色(1) = Me.pかなカナゲーム用カード型を設定ダイアログの色定DEF(1) And Me.pかなカナゲーム用カード型を設定ダイアログの色(2) = Me.pかなカナゲーム用カード型を設定ダイアログの色定DEF(2) And Me.pかなカナゲーム用カード型を設定ダイアログの色(3) = Me.pかなカナゲーム用カード型を設定ダイアログの色定DEF(3))
+        w規定値にリセット = Not (Me.pかなカナゲーム用カード型を設定ダイアログの色(1) = Me.pかなカナゲーム用カード型を設定ダイアログの色DEF(1) And Me.pかなカナゲーム用カード型を設定ダイアログの色(2) = Me.pかなカナゲーム用カード型を設定ダイアログの色DEF(2) And Me.pかなカナゲーム用カード型を設定ダイアログの色(3) = Me.pかなカナゲーム用カード型を設定ダイアログの色DEF(3))
     End Sub
 
     Private Sub かなカナゲーム用カード型設定Dlg_他のウインドウが表示あるいは非表示になりました(ByVal rMe_gmDlgID As Integer, ByVal r表示変更ウインドウID As Integer, ByVal r表示True消去False As Boolean, ByRef wRet_rMe_gmDlgIDウインドウを消去しなさい As Boolean) Handles かなカナゲーム用カード型設定Dlg.他のウインドウが表示あるいは非表示になりました

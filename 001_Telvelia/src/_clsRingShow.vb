@@ -124,9 +124,9 @@ Public Class 五clsRingShow
                         Case ColorMode_pリングの色VALcolor
                             .ccc = Me.pリングの色VALcolor
                         Case ColorMode_CopyTopItemcolor
-                            .ccc = aagg色値の検査修正値(ccc1)
+                            .ccc = Ⅹ色の値の検査修正値(ccc1)
                         Case Else 'ColorMode_Own_1_2_3_color
-                            .ccc = aagg色値の検査修正値(CInt(IIf(i = 1, ccc1, IIf(i = 2, ccc2, ccc3))))
+                            .ccc = Ⅹ色の値の検査修正値(CInt(IIf(i = 1, ccc1, IIf(i = 2, ccc2, ccc3))))
                     End Select
                 End If
             End With
@@ -225,7 +225,7 @@ Public Class 五clsRingShow
 
                     If gr Is Nothing Then
                     Else
-                        hdcs = gr.GetHdc.ToInt32
+                        hdcs = GetDC(pct.Image)
                         If hdcs = 0 Then
                         Else
                             For i = 1 To 3
@@ -266,7 +266,7 @@ Public Class 五clsRingShow
                                 End With
                             Next
 
-                            gr.ReleaseHdc(New IntPtr(hdcs))
+                            ReleaseDC(0, hdcs)
                         End If
                     End If
 
@@ -333,7 +333,7 @@ Public Class 五clsRingShow
 
                 If GraGraObject Is Nothing Then
                 Else
-                    hdcs = GraGraObject.GetHdc.ToInt32
+                    hdcs = GetDC(pct.Image)
                     If hdcs = 0 Then
                     Else
                         For i = 1 To 3
@@ -375,7 +375,7 @@ Public Class 五clsRingShow
                             End With
                         Next
 
-                        GraGraObject.ReleaseHdc(New IntPtr(hdcs))
+                        ReleaseDC(0, hdcs)
                     End If
                 End If
 
@@ -405,7 +405,7 @@ Public Class 五clsRingShow
                         gggint = DeleteObject(hPen)
                     End If
 
-                    GraGraObject.ReleaseHdc(New IntPtr(hdcs))
+                    ReleaseDC(0, hdcs)
                 End If
 
                 GraGraObject.Dispose()
@@ -985,7 +985,7 @@ Public Class 五clsRingShow
                 Dim i_ptr = 1 + Len("|||") + 1
                 If Len(ss) >= i_ptr Then
                     i = Ⅹ数値範囲Int(0, 1, CInt(Val(Mid(ss, 1, 1))))
-                    wkRingColor = aagg色値の検査修正値(CInt(Val(Mid(ss, i_ptr))))
+                    wkRingColor = Ⅹ色の値の検査修正値(CInt(Val(Mid(ss, i_ptr))))
                 End If
         End Select
 

@@ -20,7 +20,6 @@ Partial Public Class ClsTelveLia
 	Private mImg現在サイズGray As System.Drawing.Image = Nothing
 	Private WithEvents イベントgAppEventMaker As 五clsEventMaker
 	Private Const c外枠幅実寸倍数 As Single = 0.008F
-	Private Const cフレームライン幅倍数 As Single = 0.035F
 	Private mフォーム全領域 As 五basCOMgame.RECT
 	Private mカード群領域 As 五basCOMgame.RECT
 	Private mカードのサイズ高 As Integer
@@ -29,13 +28,6 @@ Partial Public Class ClsTelveLia
 	Private mRGN外枠 As Integer
 	Private mRGN描画 As Integer
 	Private mBMPカード As System.Drawing.Image = Nothing
-	Structure typeカードーデーター
-		''' <summary>
-		''' VBFixedString only affects file I/O; here each entry holds one character taken by Mid.
-		''' </summary>
-		<VBFixedString(4)> Dim 文字 As String
-		Dim 背景色 As Integer
-	End Structure
 	''' <summary>
 	''' Indices run 0 to 168, but the loops fill only 1 to 168, so element 0 is never set.
 	''' </summary>
@@ -48,19 +40,6 @@ Partial Public Class ClsTelveLia
 	Const cUserCardスケール基数WD As Short = 1000
 	Const cUserCardスケール基数HT As Short = 1000
 
-	Structure typeカード型
-		Dim mカード型名称 As String
-		Dim mカード型の形 As Integer
-		Dim mカード型データー枚数 As Integer
-		Dim m文字列ALL As String
-		Dim m文字列セグメンツ() As String
-		Dim color文字色 As Integer
-		Dim color文字色カード型設定基本 As Integer
-		Dim colorカード背景色設定値 As Integer
-		Dim 拡大率 As Single
-		Dim m星取りの数 As Single
-		Dim mカード型の文字サイズ保持() As Single
-	End Structure
 	''' <summary>
 	''' Sized 0 to 16 to match cカード型ALLmin through cカード型Allmax; built-in shapes are 0 to 8, user
 	''' shapes 9 to 16.

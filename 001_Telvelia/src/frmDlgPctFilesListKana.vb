@@ -809,7 +809,7 @@ Public Class frmDlgPctFilesListKana
 
         If g Is Nothing Then Return False
         Dim intptr As Integer
-        intptr = g.GetHdc
+        intptr = HdcFromGraphics(g)
         If intptr <> 0 Then
             Dim hRgn As Integer = CreateRectRgn(0, 0, cellwd, cellht)
             If hRgn <> 0 Then
@@ -823,7 +823,7 @@ Public Class frmDlgPctFilesListKana
                 Next
                 gggint = DeleteObject(hRgn)
             End If
-            g.ReleaseHdc(intptr)
+            g.ReleaseHdc()
         End If
         Return True
 
@@ -858,13 +858,13 @@ Public Class frmDlgPctFilesListKana
             If AppBas.gmアプリ固有クラス.aaスイスイカード描画(1, 0, bmpWH, 0) Then
                 Dim g As System.Drawing.Graphics = Graphics.FromImage(mImgCardSui文字)
                 If g Is Nothing = False Then
-                    Dim i As Integer, intPtr As Integer = g.GetHdc
+                    Dim i As Integer, intPtr As Integer = GetDC(mImgCardSui文字)
                     If intPtr <> 0 Then
                         For i = 1 To 168
                             gggbol = AppBas.gmアプリ固有クラス.aaスイスイカード描画(2, intPtr, bmpWH, i)
 
                         Next
-                        g.ReleaseHdc(intPtr)
+                        ReleaseDC(0, intPtr)
                     End If
                     g.Dispose()
                 End If

@@ -327,7 +327,7 @@ Partial Public Class 四frmDlgスイスイユラユラ
                 lbl背景色.BackColor = ⅩColor構造体_from_色値(IIf(wCボックス見本のEnable, .pスイスイ背景の色, ⅩColor構造体_to_色値(System.Drawing.SystemColors.Control)))
                 lbl背景色.Visible = wCボックス見本のEnable
 
-                lblカードの枠の色.BackColor = ⅩColor構造体_from_色値(IIf(wC枠の色Enable, .pスイスイ枠の色, ⅩColor構造体_to_色値(System.Drawing.SystemColors.Control)))
+                lblカードの枠の色.BackColor = ⅩColor構造体_from_色値(IIf(wC枠の色Enable, .pスイスイカード枠の色(2), ⅩColor構造体_to_色値(System.Drawing.SystemColors.Control)))
                 If mUserSTD Then
                     rdbtnカードの枠の色.Visible = wC枠の色Enable
                     lblカードの枠の色.Visible = wC枠の色Enable
@@ -354,7 +354,7 @@ Partial Public Class 四frmDlgスイスイユラユラ
 						o色見本.CboxCurMainColor = .pスイスイ背景の色
 					ElseIf rdbtnカードの枠の色.Checked Then
 						'枠の色
-						o色見本.CboxCurMainColor = .pスイスイ枠の色
+						o色見本.CboxCurMainColor = .pスイスイカード枠の色(2)
 					End If
 				Else
 					o色見本.CboxCurMainColor = .pスイスイ背景の色

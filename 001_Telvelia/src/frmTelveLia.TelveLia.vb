@@ -31,7 +31,7 @@ Partial Public Class ClsTelveLia
 
         wGraphics = System.Drawing.Graphics.FromImage(mBMPカード)
         If wGraphics Is Nothing = False Then
-            wHDC = wGraphics.GetHdc()
+            wHDC = GetDC(mBMPカード)
             If wHDC Then
                 If SetRect(wRECT, 0, 0, wImgW, wImgH) Then
                     If ⅩRectDraw_White_Or_Black(wHDC, wRECT, 0) Then
@@ -94,7 +94,7 @@ Partial Public Class ClsTelveLia
 ExitSUb:
                 ' ReleaseHdc must come before wGraphics.Dispose, because the Graphics cannot be
                 ' used while its HDC is held.
-                wGraphics.ReleaseHdc(wHDC)
+                ReleaseDC(0, wHDC)
                 wHDC = 0
             End If
             wGraphics.Dispose()
@@ -124,7 +124,7 @@ ExitSUb:
                 wFontSize = bmpWH * 0.55 * p現在のフォントサイズ倍数
                 wFontStyle = IIf(p現在のフォントボールド, FontStyle.Bold, FontStyle.Regular)
                 wFont = New Font(wFontN, wFontSize, wFontStyle)   'そのロゴで表示されるフォントのサイズ
-                mスイスイフォントハンドル = wFont.ToHfont
+                mスイスイフォントハンドル = HfontFromFont(wFont)
 
             Case 2
                 ' Nothing is drawn until op 1 has created the font handle.
@@ -177,15 +177,15 @@ ExitSUb:
                 ' deleted and rebuilt on every op 100.
                 If mHBMPCardSui模様 = 0 Then
                     wBMP = mImgCardSui模様
-                    mHBMPCardSui模様 = CInt(wBMP.GetHbitmap)
+                    mHBMPCardSui模様 = HbitmapFromImage(wBMP)
                 End If
                 If mHBMPCardSui文字 = 0 Then
                     wBMP = mImgCardSui文字
-                    mHBMPCardSui文字 = CInt(wBMP.GetHbitmap)
+                    mHBMPCardSui文字 = HbitmapFromImage(wBMP)
                 End If
                 If mHBMPCardSui画像 Then gggint = DeleteObject(mHBMPCardSui画像)
                 wBMP = mImgCardSui画像
-                mHBMPCardSui画像 = CInt(wBMP.GetHbitmap)
+                mHBMPCardSui画像 = HbitmapFromImage(wBMP)
                 If frmMain.Cursor <> Cursors.Default Then frmMain.Cursor = Cursors.Default
 
 

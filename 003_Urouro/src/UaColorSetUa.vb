@@ -91,6 +91,7 @@ Public Class 五clsColorSetUa
         マウス移動あるいはキー入力 = 1
         パネルモード234チェンジ = 2
         グラデーションチェンジ = 3
+        ccm枠の色 = 4                       '枠の色の変更
     End Enum
 
 

@@ -104,6 +104,20 @@ Partial Module 五basCOMgame
         Return True
     End Function
     ''' <summary>リージョン内の一点：外接長方形の中心から外へ探す。</summary>
+    ''' <summary>A new region like rgn (0 on failure); with 原点に移動 its box is moved to start at 0,0.</summary>
+    Public Function Ⅹリージョンcopy(ByVal rgn As Integer, ByVal 原点に移動 As Boolean) As Integer
+        Dim c As Integer = CreateRectRgn(0, 0, 1, 1)
+        If CombineRgn(c, rgn, rgn, RGN_COPY) = 0 Then
+            gggint = DeleteObject(c)
+            Return 0
+        End If
+        If 原点に移動 Then
+            Dim r As RECT
+            gggint = GetRgnBox(c, r)
+            gggint = OffsetRgn(c, -r.lll, -r.ttt)
+        End If
+        Return c
+    End Function
     Public Function Ⅹリージョン内の_x_y_を返す(ByVal rgn As Integer, ByRef x As Integer, ByRef y As Integer) As Boolean
         Dim rc As RECT
         If rgn = 0 OrElse GetRgnBox(rgn, rc) < 2 Then Return False
@@ -191,7 +205,7 @@ Partial Module 五basCOMgame
         End If
         Return IsRectEmpty(wRect) = 0
     End Function
-    Public Function ⅩRectDraw(ByVal hDC As Integer, ByRef rc As RECT, ByVal color As Integer, ByVal left As Integer, ByVal top As Integer, ByVal wd As Integer, ByVal ht As Integer, ByVal 色をぼかす_Enabled_Off As Boolean) As Boolean
+    Public Function ⅩRectDraw(ByVal hDC As Integer, ByRef rc As RECT, ByVal color As Integer, Optional ByVal left As Integer = 0, Optional ByVal top As Integer = 0, Optional ByVal wd As Integer = 0, Optional ByVal ht As Integer = 0, Optional ByVal 色をぼかす_Enabled_Off As Boolean = False) As Boolean
         Dim wRC As RECT
         If hDC = 0 OrElse Not ⅩRectCopyOrMake(wRC, rc, left, top, wd, ht) Then Return False
         Dim hBr As Integer = CreateSolidBrush(If(色をぼかす_Enabled_Off, Ⅹ色をぼかすOnEnabledOff(False, color), Ⅹ色LONG値(color)))

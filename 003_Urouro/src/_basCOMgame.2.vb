@@ -683,7 +683,7 @@ Partial Module 五basCOMgame
 
 
 #Region "Control.GetRegion().GetHrgn() から rgnを取得してフォーム適用"
-    Public Function ⅩSetWindowRgnDo(ByVal hwnd As Int64, ByVal RGNコピー元 As Int64, ByVal OffsetX As Int64, ByVal OffsetY As Int64) As Boolean
+    Public Function ⅩSetWindowRgnDo(ByVal hwnd As Int64, ByVal RGNコピー元 As Int64, Optional ByVal OffsetX As Int64 = 0, Optional ByVal OffsetY As Int64 = 0) As Boolean
         ' CombineRgn needs an existing destination, so a 1x1 region is made first and overwritten
         ' with a copy, leaving the source region unchanged.
         Dim CopyRGN As Int64 = CreateRectRgn(0, 0, 1, 1)

@@ -481,17 +481,17 @@ Public Function ⅩImageから_GDI用BMPを_作り選択_後で消す(ByVal 作�
 
         If Not g Is Nothing Then
             'PictureBoxのHDC取得
-            GDIHDC = g.GetHdc
+            GDIHDC = GetDC(img)
             If (GDIHDC <> 0) Then
                 'マジックのGDIオブジェクト設定
-                GDIbmp = (CType(img, Bitmap)).GetHbitmap
+                GDIbmp = HbitmapFromImage(img)
                 If (GDIbmp <> 0) Then
                     'コピー元ビットマップの選択とデフォルトへの復帰
                     oldbmp = SelectObject(GDIHDC, GDIbmp)
                     If (oldbmp <> 0) Then Return True
                     gggint = DeleteObject(GDIbmp)
                 End If
-                g.ReleaseHdc(GDIHDC)
+                ReleaseDC(0, GDIHDC)
             End If
             g.Dispose()
         End If
@@ -502,7 +502,7 @@ Public Function ⅩImageから_GDI用BMPを_作り選択_後で消す(ByVal 作�
         ' before the Graphics is disposed.
         gggint = SelectObject(GDIHDC, oldbmp)
         gggint = DeleteObject(GDIbmp)
-        g.ReleaseHdc(GDIHDC)
+        ReleaseDC(0, GDIHDC)
         g.Dispose()
         Return True
     End If

@@ -366,7 +366,7 @@ Partial Module 五basCOMgame
         Return False
     End Function
 
-    Public Function Ⅹ領域内をグラデーションカラーで描画(ByVal hDC As Integer, ByVal 描画RGN As Integer, ByVal 内領域分割数 As Integer, ByVal グラデ段階数 As Integer, ByVal 色 As Integer, ByVal 明るい色倍数_050_to_099 As Single, ByVal 内明るい外暗い As Boolean) As Boolean
+    Public Function Ⅹ領域内をグラデーションカラーで描画(ByVal hDC As Integer, ByVal 描画RGN As Integer, ByVal 内領域分割数 As Integer, ByVal グラデ段階数 As Integer, ByVal 色 As Integer, ByVal 明るい色倍数_050_to_099 As Single, Optional ByVal 内明るい外暗い As Boolean = False) As Boolean
         Dim MAX1181 As Integer
         Dim BrshINTCol() As Integer = {0}
         Dim BrshINTGraDat() As Integer = {0}

@@ -228,6 +228,38 @@ Module 五basゲーム専用共有
     End Function
 
     ''' <summary>
+    ''' Like GMCOMⅩユラユラデーター処理, but op 1 makes the zoom swing r周期 times along the path
+    ''' between 0.5 and 1.5, by rサイズ変化 plus up to r揺れ of chance, from a random start.
+    ''' </summary>
+    Public Function GMCOMⅩユラユラデーター処理_05_to_15(ByVal op As Integer, ByRef wズーム() As Single, ByVal rMax As Integer, ByVal rIdx As Integer,
+            ByVal r幅 As Integer, ByVal r高 As Integer, ByRef w描画幅 As Integer, ByRef w描画高 As Integer,
+            ByVal r全画幅 As Integer, ByVal r全画高 As Integer, ByVal r揺れ As Single, ByVal rサイズ変化 As Single, ByVal r周期 As Integer) As Boolean
+        If op <> 1 Then Return GMCOMⅩユラユラデーター処理(op, wズーム, rMax, rIdx, r幅, r高, w描画幅, w描画高, r全画幅, r全画高, r揺れ, rサイズ変化)
+        If rMax < 1 Then Return False
+        ReDim wズーム(rMax)
+        Dim a As Double = rサイズ変化 + r揺れ * Rnd(), ph As Double = 2 * Math.PI * Rnd()
+        For i As Integer = 1 To rMax
+            wズーム(i) = CSng(Math.Max(0.5, Math.Min(1.5, 1 + a * Math.Sin(ph + 2 * Math.PI * r周期 * i / rMax))))
+        Next
+        Return True
+    End Function
+
+    ''' <summary>All cards zoom together: at step rCount the size swings by r振れ (0.5 to 1.5 times) once every r周期 steps.</summary>
+    Public Function GMCOMⅩユラユラデーター処理_05_to_15_シンクロ(ByVal rCount As Integer, ByVal r幅 As Integer, ByVal r高 As Integer,
+            ByRef w描画幅 As Integer, ByRef w描画高 As Integer, ByVal r周期 As Integer, ByVal r振れ As Single) As Boolean
+        Dim z As Double = Math.Max(0.5, Math.Min(1.5, 1 + r振れ * Math.Sin(2 * Math.PI * rCount / Math.Max(1, r周期))))
+        w描画幅 = Math.Max(1, CInt(r幅 * z))
+        w描画高 = Math.Max(1, CInt(r高 * z))
+        Return True
+    End Function
+
+    ''' <summary>The count and time menu shows only while neither スイスイ/ユラユラ nor a card show runs.</summary>
+    Public Function GMCOM_ゲームデーターメニュー_VisibleSet(ByVal mn As ToolStripMenuItem) As Boolean
+        mn.Visible = ppスイスイフラフラ_いずれも停止している And Not ppカードショー_or_カードショーテスト_を実行中
+        Return mn.Visible
+    End Function
+
+    ''' <summary>
     ''' Thins an outline: drops repeated points and the inner points of straight horizontal and
     ''' vertical runs; unless rClose, also a last point equal to the first. Returns the last index.
     ''' </summary>

@@ -70,8 +70,8 @@ Public Class 四frmDlgUserCardMake
                 mPts(i).X = CInt(Val(xy(2 * i + 1))) : mPts(i).Y = CInt(Val(xy(2 * i + 2)))
             Next
         Else
-            Dim rgn, rgn枠, rgnDef, rgnDef枠, w, h, wd, hd As Integer
-            gggint = frmMain.aaDlgCardRgnMakeIO(2022, "", Nothing, idx + 9, cスケール, 0, rgn, rgn枠, w, h, rgnDef, rgnDef枠, wd, hd)
+            Dim rgnDef, rgnDef枠, wd, hd As Integer
+            gggbol = gmアプリ固有クラス.aaゲームカード型リージョンを作る(True, idx + 9, cスケール, cスケール, rgnDef, rgnDef枠, 0, 0, wd, hd)
             ReDim mPts(15)
             For k As Integer = 0 To 15
                 Dim a As Double = 2 * Math.PI * k / 16
@@ -82,7 +82,7 @@ Public Class 四frmDlgUserCardMake
                 mPts(k).X = CInt((wd / 2 + r * Math.Cos(a)) * cスケール / Math.Max(1, wd))
                 mPts(k).Y = CInt((hd / 2 + r * Math.Sin(a)) * cスケール / Math.Max(1, hd))
             Next
-            For Each h2 As Integer In {rgn, rgn枠, rgnDef, rgnDef枠}
+            For Each h2 As Integer In {rgnDef, rgnDef枠}
                 If h2 <> 0 Then gggint = DeleteObject(h2)
             Next
         End If

@@ -576,8 +576,9 @@ Partial Module 五basCOMgame
             g.CompositingMode = CompositingMode.SourceCopy
             g.InterpolationMode = If(mode = 4, InterpolationMode.HighQualityBilinear, InterpolationMode.NearestNeighbor)
             g.PixelOffsetMode = PixelOffsetMode.Half
-            Using ia As New ImageAttributes()
-                ia.SetWrapMode(WrapMode.TileFlipXY)
+            ' Edge pixels are mirrored only for HALFTONE's blending: under Mono that costs a copy of the whole source.
+            Using ia As ImageAttributes = If(mode = 4, New ImageAttributes(), Nothing)
+                If ia IsNot Nothing Then ia.SetWrapMode(WrapMode.TileFlipXY)
                 g.DrawImage(src, New Rectangle(0, 0, b.Width, b.Height), sx + If(sw < 0, sw, 0), sy + If(sh < 0, sh, 0), Math.Abs(sw), Math.Abs(sh), GraphicsUnit.Pixel, ia)
             End Using
         End Using

@@ -1539,7 +1539,7 @@ Step999:
                 If Len(s) > 9 Then s = Left(s, 9)
 
             Case 17340
-                pカードショーモードの実行順序文字列_RW = ⅩIniデーター文_RW(17340, "", wCardShowMode_UseArySt)
+                pカードショーモードの実行順序文字列_RW = ⅩIniデーター文_RW(17340, "pカードショーモードの実行順序文字列", wCardShowMode_UseArySt)
                 Exit Function
             Case 17330
                 pカードショーモードの実行順序文字列 = ⅩIniデーター文_RW(17330, "", s)
@@ -2214,7 +2214,7 @@ Step999:
 
                 End If
             Case 17340
-                pショーカード型_RW = ⅩIniデーター文_RW(17340, "", wカード割り付け)
+                pショーカード型_RW = ⅩIniデーター文_RW(17340, "pショーカード型", wカード割り付け)
                 Exit Function
             Case 17330
                 gggstr = pショーカード型_RW(17320, ⅩIniデーター文_RW(17330, "", s))
@@ -2391,7 +2391,7 @@ Step999:
                 ZCardColor2(idx) = Ⅹ色の値の検査修正値(CInt(Val(s)))
             Case 17340
                 Dim ColorList As String = ZCardColor2(1) & "," & ZCardColor2(2) & "," & ZCardColor2(3) & ","
-                pカードショー用カード型を設定ダイアログの色_RW = ⅩIniデーター文_RW(17340, "", ColorList)
+                pカードショー用カード型を設定ダイアログの色_RW = ⅩIniデーター文_RW(17340, "pカードショー用カード型を設定ダイアログの色", ColorList)
                 Exit Function
             Case 17330
                 Dim ColorAry() As String = {""}

@@ -321,7 +321,7 @@ Partial Public Class ClsTelveLia
                 For i As Integer = 1 To 4
                     dm &= (CStr(cls(i)) & ",")
                 Next
-                Return ⅩIniデーター文_RW(17340, "", dm)
+                Return ⅩIniデーター文_RW(17340, "pゲーム配色", dm)
             Case 17330
                 Dim dt() As String = New String() {""}
                 Dim dm As String = ⅩIniデーター文_RW(17330, "", s)

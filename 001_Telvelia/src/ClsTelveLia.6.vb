@@ -251,7 +251,7 @@ Partial Public Class ClsTelveLia
             Case KpropCmds.Gコンボボックス選択項目操作時, KpropCmds.G値を更新してから読込時
                 If mt <> s Then mt = s
             Case KpropCmds.Gⅹiniデーター文を更新してからの読み込みの読込時
-                Return ⅩIniデーター文_RW(KpropCmds.Gⅹiniデーター文を更新してからの読み込みの読込時, "", mt)
+                Return ⅩIniデーター文_RW(KpropCmds.Gⅹiniデーター文を更新してからの読み込みの読込時, "pフォント名", mt)
             Case KpropCmds.Gⅹiniデーター中から配列データーの中にいるかをVal数値変換で調べる文字返し
                 mt = ⅩIniデーター文_RW(KpropCmds.Gⅹiniデーター中から配列データーの中にいるかをVal数値変換で調べる文字返し, "", s)
             Case Else
@@ -435,7 +435,7 @@ Partial Public Class ClsTelveLia
 
             Case KpropCmds.Gⅹiniデーター文を更新してからの読み込みの読込時
                 Dim w As String = mz(1) & "," & mz(2) & "," & mz(3) & ","
-                Return ⅩIniデーター文_RW(KpropCmds.Gⅹiniデーター文を更新してからの読み込みの読込時, "", w)
+                Return ⅩIniデーター文_RW(KpropCmds.Gⅹiniデーター文を更新してからの読み込みの読込時, "pかなカナゲーム用カード型を設定ダイアログの色", w)
 
             Case KpropCmds.Gⅹiniデーター中から配列データーの中にいるかをVal数値変換で調べる文字返し
                 Dim aA As String() = {""}

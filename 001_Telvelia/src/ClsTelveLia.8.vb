@@ -77,7 +77,7 @@ Partial Public Class ClsTelveLia
 
     ''' <summary>
     ''' 17300 sets every game property to its default, 17330 reads each from its "name=value" line
-    ''' and 17340 appends one line per property after CurIDX.
+    ''' and 17340 appends one line per property after CurIDX; the two picture dialogs then do theirs.
     ''' </summary>
     Friend Function aaプロパティ初期化_INI読出し書込みsub(ByRef プロパコマンド As Integer, ByRef ini配列() As String, ByRef CurIDX As Integer) As Boolean
         Dim wAry() As String = {""}
@@ -109,6 +109,8 @@ Partial Public Class ClsTelveLia
                     ini配列(CurIDX) = p(17340, "")
                 Next
         End Select
+        gggbol = DlgFileカード用.aaプロパティ初期化_INI読出し書込みsub(プロパコマンド, ini配列, CurIDX)
+        gggbol = DlgFileゲーム用.aaプロパティ初期化_INI読出し書込みsub(プロパコマンド, ini配列, CurIDX)
         Return True
     End Function
 

@@ -80,7 +80,7 @@ Partial Public Class ClsTelveLia
         If rあたり_1ハズレ_0 = 1 Then msサウンドあたり = s Else mmsサウンドハズレ = s
       Case 17340
         Dim tstr As String = mmsサウンドハズレ & msep & msサウンドあたり
-        Return ⅩIniデーター文_RW(17340, , tstr)
+        Return ⅩIniデーター文_RW(17340, "pサウンドあたりハズレ", tstr)
       Case 17330
         Dim t23ini As String = ⅩIniデーター文_RW(17330, , s)
         Dim dif As Object = InStr(t23ini, msep)
@@ -116,7 +116,7 @@ Partial Public Class ClsTelveLia
         mgAry(1) = pサウンドあたりDEF : mgAry(2) = pサウンドハズレDEF
       Case 17340
         Dim tstr As String = pサウンドファイルの配列_RW(17450, mgAry, "")
-        Return ⅩIniデーター文_RW(17340, , tstr)
+        Return ⅩIniデーター文_RW(17340, "pサウンドファイルの配列", tstr)
       Case 17330
         Dim t23ini As String = ⅩIniデーター文_RW(17330, , rAryDataStr)
         Return pサウンドファイルの配列_RW(17460, mgAry, t23ini)
@@ -347,7 +347,7 @@ Partial Public Class ClsTelveLia
         If Len(ml使用中) < 2 Or InStr(ml使用中, "★") = 0 Then ml使用中 = pゲームカード型すべてのDEF
         rtstr = "★" & pゲームカード型使用中の現在のIDX & "★"
         If InStr(ml使用中, rtstr) = 0 Then pゲームカード型使用中の現在のIDX = Val(Mid(ml使用中, 2))  '次の対象 or実行前で使えない値のアップ
-      Case 17340 : Return ⅩIniデーター文_RW(17340, , ml使用中)
+      Case 17340 : Return ⅩIniデーター文_RW(17340, "pゲームカード型", ml使用中)
       Case 17330
         gggstr = pゲームカード型_RW(17320, ⅩIniデーター文_RW(17330, , s))
       Case 102040

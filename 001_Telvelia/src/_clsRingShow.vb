@@ -979,7 +979,7 @@ Public Class 五clsRingShow
                 i = Ⅹ数値範囲Int(0, c候補数 - 1, CInt(Val(s)))
             Case Is = cプロパＩＮＩ保存
                 Dim ss = CStr(i) & "|||" & CStr(wkRingColor)
-                Return ⅩIniデーター文_RW(cプロパＩＮＩ保存, "", ss)'読出し
+                Return ⅩIniデーター文_RW(cプロパＩＮＩ保存, "pリングの色", ss)'読出し
             Case Is = cプロパＩＮＩ修復
                 Dim ss = ⅩIniデーター文_RW(cプロパＩＮＩ修復, "", s)'読込み
                 Dim i_ptr = 1 + Len("|||") + 1

@@ -558,6 +558,7 @@ exitDO:
 
 				mDoEventsCall = False
 				gmスイスイ再スタート原因 = 0
+				ppスイスイ実行中 = False : ppユラユラ実行中 = False : ppスイスイandユラユラ実行中 = False
 				gggbol = zz移動描画用のBMPとRGNを削除_すべのメンバ()
 				Select Case 3
 					Case 3
@@ -763,7 +764,7 @@ exitDO:
 						wy = wy * Sabun
 						wx = Math.Min(wx, 全画幅 \ 2)
 						wy = Math.Min(wy, 全画高 \ 2)
-						wx = CLng(wx * w_宥及) \ 2 * 2 : wy = CLng(wy * w_宥及) \ 2 * 2
+						wx = (CLng(wx * w_宥及) \ 2) * 2 : wy = (CLng(wy * w_宥及) \ 2) * 2
 
 						gggint = SetRect(.全範囲, 0 - wx, 0 - wy, 全画幅, 全画高)
 						.枠幅実寸 = Math.Max(3.0F, (wx + wy) * w枠幅比率)
@@ -1609,7 +1610,7 @@ exitDO:
 				mCurスイスイ枠の色(sCurスイスイ枠の色Idx) = Ⅹ色の値の検査修正値(Val(s))
 			Case 17340
 				Dim SSWK As String = mCurスイスイ枠の色(1) & "," & mCurスイスイ枠の色(2) & "," & mCurスイスイ枠の色(3) & "," & mCurスイスイ枠の色(4) & ","
-				pスイスイカード枠の色_RW = ⅩIniデーター文_RW(17340, "", SSWK)
+				pスイスイカード枠の色_RW = ⅩIniデーター文_RW(17340, "pスイスイカード枠の色", SSWK)
 				Exit Function
 			Case 17330
 				Dim ini配列() As String = {""}

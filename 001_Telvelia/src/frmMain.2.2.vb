@@ -158,7 +158,7 @@ I17400:
     End Sub
     Private Sub イベントgAppEventMaker_ゲーム開始と停止(ByVal r開始True停止False As Boolean, ByRef wOptionRetStr As String) Handles イベントgAppEventMaker.ゲーム開始と停止
         If r開始True停止False Then
-            If ppスイスイフラフラ_いずれかあるいは両方_を実行中 Then ooスイスイ.aaスイスイとユラユラ実行の開始と停止(5, False)
+            If ppスイスイフラフラ_いずれかあるいは両方_を実行中 Then ooスイスイ.aaスイスイとユラユラ実行の開始と停止(3, False)
         End If
         Me.mn1gameゲームクリア.Enabled = r開始True停止False : Me.mn1gameゲーム背景画像を次の画像に切り替え.Enabled = r開始True停止False : Me.mn3optゲーム用カード型を切替.Enabled = r開始True停止False
         Me.mn500カードショー.Visible = Not r開始True停止False : Me.mn8suiyula.Visible = Not r開始True停止False

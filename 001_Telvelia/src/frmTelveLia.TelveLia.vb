@@ -172,7 +172,8 @@ ExitSUb:
                 ' The wait cursor shows only on the first build, when no pattern bitmap exists
                 ' yet.
                 If mHBMPCardSui模様 = 0 Then frmMain.Cursor = Cursors.WaitCursor
-                gggbol = DlgFileカード用.aaスイスイ操作_MakeBmp(200, 300, mImgCardSui模様, mImgCardSui文字, mImgCardSui画像, mスイスイ画像枚数)
+                ' Cells of 195: the 168 character cells (32760 wide) stay within the 32767 pixels a Mono bitmap can be drawn on.
+                gggbol = DlgFileカード用.aaスイスイ操作_MakeBmp(195, 300, mImgCardSui模様, mImgCardSui文字, mImgCardSui画像, mスイスイ画像枚数)
                 ' Pattern and character HBITMAPs are built once and kept. The photo HBITMAP is
                 ' deleted and rebuilt on every op 100.
                 If mHBMPCardSui模様 = 0 Then
@@ -240,11 +241,11 @@ ExitSUb:
                 If スイスイ_カードショー_カードイメージタイプ = 0 Then
                     mスイスイ画像タイプ = mスイスイ次のタイプ
                 End If
-                w各カード幅 = 200
+                w各カード幅 = 195
                 If mスイスイ画像タイプ = 3 Then
                     wHitテーブルID = 300
                 Else
-                    wHitテーブルID = 200
+                    wHitテーブルID = 195
                 End If
                 Select Case mスイスイ画像タイプ
                     Case 1

@@ -81,7 +81,7 @@ Partial Module 五basCOMgame
                 ' effect at None.
                 Dim filedropdata As DataObject = e.Data
                 If filedropdata.ContainsFileDropList() Then
-                    Dim fileNames As Specialized.StringCollection = filedropdata.GetFileDropList()
+                    Dim fileNames As New Specialized.StringCollection : fileNames.AddRange(CType(filedropdata.GetData(DataFormats.FileDrop), String()))
                     If fileNames IsNot Nothing Then
                         Dim fileName As String, extOne As String
                         ' Entries in 拡張子集 must be separated by "*" so each extension is matched
@@ -158,7 +158,7 @@ Partial Module 五basCOMgame
                     Try
                         Dim filedropdata As DataObject = e.Data
                         If filedropdata.ContainsFileDropList() Then
-                            Dim fileNames As Specialized.StringCollection = filedropdata.GetFileDropList()
+                            Dim fileNames As New Specialized.StringCollection : fileNames.AddRange(CType(filedropdata.GetData(DataFormats.FileDrop), String()))
                             If fileNames IsNot Nothing Then
                                 Dim fileName As String, fs As Integer = -1, ff As Integer = -1
                                 For i As Integer = 0 To fileNames.Count - 1

@@ -128,7 +128,11 @@ Module 五basゲーム専用共有
             gmアプリ終了する = False
             If gAppEventMaker Is Nothing Then gAppEventMaker = New 五clsEventMaker
             wイベント = gAppEventMaker
-            If gmComFileBmp Is Nothing Then gmComFileBmp = New 五clsPctFileOpenWithBuff
+            If gmComFileBmp Is Nothing Then
+                gmComFileBmp = New 五clsPctFileOpenWithBuff
+                ' Room for two full picture lists (192 pictures each): the game's and スイスイ's.
+                gggbol = gmComFileBmp.aaStartSet(384)
+            End If
             If Not 五basCOMgame.ⅩⅩⅩAppOwnHDC_make_del_in_AppMain_Form_Load_FormClose_もしエラーなら_End_する(1) Then Return False
             frm.Text = GMCOMアプリタイトル("")
             wMenuHight = If(menu Is Nothing, 0, menu.Height)

@@ -118,6 +118,14 @@ Partial Module 五basCOMgame
         End If
         Return c
     End Function
+    ''' <summary>Moves rc (keeping its size) so that it lies inside big as far as it fits; True if it had to move.</summary>
+    Public Function ⅩRectIntoBigRect(ByRef rc As RECT, ByRef big As RECT) As Boolean
+        Dim dx As Integer = Math.Max(big.lll - rc.lll, Math.Min(0, big.rrr - rc.rrr))
+        Dim dy As Integer = Math.Max(big.ttt - rc.ttt, Math.Min(0, big.bbb - rc.bbb))
+        If dx = 0 And dy = 0 Then Return False
+        gggint = OffsetRect(rc, dx, dy)
+        Return True
+    End Function
     Public Function Ⅹリージョン内の_x_y_を返す(ByVal rgn As Integer, ByRef x As Integer, ByRef y As Integer) As Boolean
         Dim rc As RECT
         If rgn = 0 OrElse GetRgnBox(rgn, rc) < 2 Then Return False

@@ -230,7 +230,7 @@ Optional ByRef ユーザーカードタイトル As String = "" _
 
 
             Case 17340  'プロパ保存                 
-                Return 五basCOMgame.ⅩIniデーター文_RW(17340, , ee)
+                Return 五basCOMgame.ⅩIniデーター文_RW(17340, "pゲームカード型", ee)
             Case 17330  'プロパ復元   
                 五basCOMgame.gggstr = pゲームカード型_RW(17320, 五basCOMgame.ⅩIniデーター文_RW(17330, , s))
             Case 30000

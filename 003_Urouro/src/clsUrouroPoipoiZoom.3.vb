@@ -263,7 +263,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
                 pサウンドファイル_RW = str
                 Exit Function
             Case 17320 : str = s
-            Case 17340 : pサウンドファイル_RW = ⅩIniデーター文_RW(17340, "", str)
+            Case 17340 : pサウンドファイル_RW = ⅩIniデーター文_RW(17340, "pサウンドファイル", str)
                 Exit Function
             Case 17330 : str = ⅩIniデーター文_RW(17330, "", s)
         End Select
@@ -386,7 +386,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
                 pサウンドファイルの配列_RW = ""
             Case 17340
                 str変換 = pサウンドファイルの配列_RW(17450, _ary, "")
-                pサウンドファイルの配列_RW = ⅩIniデーター文_RW(17340, "", str変換)
+                pサウンドファイルの配列_RW = ⅩIniデーター文_RW(17340, "pサウンドファイルの配列", str変換)
             Case 17330
                 strFile = ⅩIniデーター文_RW(17330, "", rAryDataStr)
                 If InStr(strFile, ":\") = 0 Then

@@ -151,7 +151,7 @@ Partial Public Class frmMain
                 p基本モードのミックスモード_RW = 変更前
                 Exit Function
             Case 17340
-                p基本モードのミックスモード_RW = ⅩIniデーター文_RW(17340, "", 変更前)
+                p基本モードのミックスモード_RW = ⅩIniデーター文_RW(17340, "p基本モードのミックスモード", 変更前)
                 Exit Function
             Case 17330
                 変更前 = ⅩVBStrLeft(ⅩIniデーター文_RW(17330, "", s) & "01111111", 8)
@@ -288,7 +288,7 @@ Partial Public Class frmMain
                 For ループi = 1 To 12
                     strIni = strIni & strKEY(ループi) & ","
                 Next
-                p配色データー_RW = ⅩIniデーター文_RW(17340, "", strIni)
+                p配色データー_RW = ⅩIniデーター文_RW(17340, "p配色データー", strIni)
                 Exit Function
             Case 17330
                 strIni = ⅩIniデーター文_RW(17330, "", s)
@@ -382,7 +382,7 @@ Partial Public Class frmMain
                 Exit Function
             Case 17320 'Propertyフォント名
                 p標準フォント名 = s
-            Case 17340 : pフォント名_RW = ⅩIniデーター文_RW(17340, "", p標準フォント名) : Exit Function
+            Case 17340 : pフォント名_RW = ⅩIniデーター文_RW(17340, "pフォント名", p標準フォント名) : Exit Function
             Case 17330
                 p標準フォント名 = ⅩIniデーター文_RW(17330, "", s)
         End Select

@@ -197,7 +197,7 @@ Partial Public Class frmMain
                         & CStr(sカードの色(2)) & "," _
                         & CStr(sカードの色(3)) & ","
 
-                    Return 五basCOMgame.ⅩIniデーター文_RW(COMpropertyGETファイル記録用, "", s文字列)
+                    Return 五basCOMgame.ⅩIniデーター文_RW(COMpropertyGETファイル記録用, "pゲーム用カード型を設定ダイアログの色", s文字列)
 
                 Case COMpropertySetファイル書込み取得
                     Dim 四文字() As String = {""}

@@ -1,0 +1,80 @@
+Public Class 操作Tests
+
+    <Fact>
+    Public Sub 基本モードと枚数とオプションは次の起動でも残る()
+        Using u As New Urouro起動
+            u.f.mn1gam基本モードDo_3.PerformClick()
+            u.f.mn1gamカード枚数Do_2.PerformClick()
+            u.f.mn3optオプション設定Dlg表示.PerformClick()
+            Dim dlg = Application.OpenForms.OfType(Of frmDlgOptionUrouro)().Single()
+            dlg.lstカードスピード.SelectedIndex = 0
+            Assert.Equal(3, u.f.p基本モード)
+            Assert.Equal(2, u.ゲーム.pカード枚数)
+            Assert.Equal(0, u.ゲーム.pカードスピード)
+        End Using
+        Using u As New Urouro起動(True)
+            Assert.Equal(3, u.f.p基本モード)
+            Assert.True(u.f.mn1gam基本モードDo_3.Checked)
+            Assert.Equal(2, u.ゲーム.pカード枚数)
+            Assert.True(u.f.mn1gamカード枚数Do_2.Checked)
+            Assert.Equal(0, u.ゲーム.pカードスピード)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub おまかせは探すカードを当て_オートはタイマーで続ける()
+        Using u As New Urouro起動
+            u.ゲーム中に(Sub()
+                            u.f.mnuvvvおまかせ.PerformClick()
+                            Assert.Equal(99, u.ゲーム.aa残りカード枚数())
+                            u.f.mnuwwwオートモード開始.PerformClick()
+                            Assert.True(u.f.timオートモード.Enabled)
+                            u.f.btnオートモード停止.PerformClick()
+                            Assert.False(u.f.timオートモード.Enabled)
+                        End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 背景画像の表示と切り替え間隔はメニューで変わる()
+        Using u As New Urouro起動
+            Dim shown As Boolean = u.ゲーム.pゲーム背景画像を表示BOOL
+            u.f.mn5ゲーム背景画像を表示する.PerformClick()
+            Assert.NotEqual(shown, u.ゲーム.pゲーム背景画像を表示BOOL)
+            u.f.mn5ゲーム背景画像の切り替え時間間隔Do_4.PerformClick()
+            Assert.Equal(300, u.ゲーム.pゲーム背景画像の切り替え時間間隔)
+            Assert.True(u.f.mn5ゲーム背景画像の切り替え時間間隔Do_4.Checked)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 最大化は画面いっぱいにし_二度目で元に戻す()
+        Using u As New Urouro起動
+            u.f.mnbbb最大化.PerformClick()
+            Assert.Equal(Screen.PrimaryScreen.WorkingArea.Size, u.f.Size)
+            Assert.Equal("＞ 標準化 ＜", u.f.mnbbb最大化.Text)
+            u.f.mnbbb最大化.PerformClick()
+            Assert.True(u.f.Width < Screen.PrimaryScreen.WorkingArea.Width)
+            Assert.Equal("＜ 最大化 ＞", u.f.mnbbb最大化.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ユーザーカードの形は保存され次の起動でも残る()
+        Dim pts() As 五basCOMgame.POINTAPI = {New 五basCOMgame.POINTAPI With {.X = 0, .Y = 0}, New 五basCOMgame.POINTAPI With {.X = 1000, .Y = 0},
+                                             New 五basCOMgame.POINTAPI With {.X = 500, .Y = 1000}}
+        Dim rec As String = ""
+        Using u As New Urouro起動
+            Assert.True(u.f.aaDlgCardRgnMakeIOEX(0, "さんかく", True, 1, 1, 1, 2, pts, 1000, 1000))
+            u.ゲーム.aaカード型データー読み書き(1005, rec, 1)
+            Assert.Contains("さんかく", rec)
+            Assert.EndsWith("<>3<>0,0,1000,0,500,1000,<>", rec)
+        End Using
+        Using u As New Urouro起動(True)
+            Dim rec2 As String = ""
+            u.ゲーム.aaカード型データー読み書き(1005, rec2, 1)
+            Assert.Equal(rec, rec2)
+        End Using
+    End Sub
+
+End Class

@@ -304,7 +304,7 @@ Partial Public Class ClsPitapeta
 				pサウンドファイルの配列_RW = ""
 			Case ジェネラルプロパティーINI設定
 				Dim strAry As String = pサウンドファイルの配列_RW(ジェネラルプロパティーDEFから取得, wAry, "")
-				pサウンドファイルの配列_RW = ⅩIniデーター文_RW(ジェネラルプロパティーINI設定, , strAry)
+				pサウンドファイルの配列_RW = ⅩIniデーター文_RW(ジェネラルプロパティーINI設定, "pサウンドファイルの配列", strAry)
 			Case ジェネラルプロパティーINI
 				Dim str As String = ⅩIniデーター文_RW(ジェネラルプロパティーINI, , rAryDataStr)
 				If InStr(str, ":\") = False Then
@@ -374,7 +374,7 @@ Partial Public Class ClsPitapeta
 			Case ジェネラルプロパティーSET
 				wStr = s
 			Case ジェネラルプロパティーINI設定
-				pサウンドファイル_RW = ⅩIniデーター文_RW(ジェネラルプロパティーINI設定, , wStr)
+				pサウンドファイル_RW = ⅩIniデーター文_RW(ジェネラルプロパティーINI設定, "pサウンドファイル", wStr)
 				Exit Function
 			Case ジェネラルプロパティーINI
 				wStr = ⅩIniデーター文_RW(ジェネラルプロパティーINI, , s)

@@ -59,7 +59,7 @@ Partial Public Class ClsPitapeta
                     Sゲームカード型 = pゲームカード型すべてのDEF
                 End If
 
-            Case 17340 : Return ⅩIniデーター文_RW(17340, "", Sゲームカード型)
+            Case 17340 : Return ⅩIniデーター文_RW(17340, "pゲームカード型", Sゲームカード型)
 
             Case 17330
                 gggstr = pゲームカード型_RW(17320, ⅩIniデーター文_RW(17330, "", s))
@@ -219,7 +219,7 @@ Partial Public Class ClsPitapeta
                 End If
 
             Case 17340
-                Return ⅩIniデーター文_RW(17340, "", Sゲームカード型)
+                Return ⅩIniデーター文_RW(17340, "pスイスイカード型", Sゲームカード型)
 
             Case 17330
                 gggstr = pスイスイカード型_RW(17320, ⅩIniデーター文_RW(17330, "", s))

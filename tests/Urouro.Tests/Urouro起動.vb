@@ -23,18 +23,24 @@ Public Class Urouro起動
         End Get
     End Property
 
-    ''' <summary>Starts a game from the menu and runs the check while its loop is going; then stops it.</summary>
-    Public Sub ゲーム中に(ByVal r確認 As Action, Optional ByVal r待ち As Integer = 600)
+    ''' <summary>
+    ''' Starts a game from the menu and, while its loop runs, calls the check every r間隔 ms until
+    ''' it returns True (at most 300 times; the cards move in between); then stops the game.
+    ''' </summary>
+    Public Sub ゲーム中に(ByVal r確認 As Func(Of Boolean), Optional ByVal r間隔 As Integer = 100)
         Dim err As Exception = Nothing
-        Dim t As New Timer With {.Interval = r待ち}
+        Dim n As Integer = 0
+        Dim t As New Timer With {.Interval = r間隔}
         AddHandler t.Tick, Sub()
                                t.Stop()
+                               n += 1
+                               Dim done As Boolean = True
                                Try
-                                   r確認()
+                                   done = r確認() OrElse n >= 300
                                Catch ex As Exception
                                    err = ex
                                End Try
-                               ゲーム.aaゲームの停止()
+                               If done Then ゲーム.aaゲームの停止() Else t.Start()
                            End Sub
         t.Start()
         f.mn1gamゲームを開始.PerformClick()

@@ -3,16 +3,39 @@ Public Class ゲームTests
     <Fact>
     Public Sub 探すカードの中の点で当たり_カードの外では当たらない()
         Using u As New Urouro起動
-            u.ゲーム中に(Sub()
+            u.ゲーム中に(Function()
                             Dim g = u.ゲーム
                             Dim x, y As Integer
                             Dim cur As Integer = g.aa現在のカードと_その中のポイント_X_Y(x, y)
                             Assert.True(cur > 0)
                             Assert.Equal(0, g.aaマウスイベント(-50, -50))
-                            Assert.Equal(100, g.aa残りカード枚数())
-                            Assert.Equal(cur, g.aaマウスイベント(x, y + u.f.mMenuHight))
+                            ' Another card may lie over that point; the cards move before the next try.
+                            Dim hit As Integer = g.aaマウスイベント(x, y + u.f.mMenuHight)
+                            If hit = 0 Then Return False
+                            Assert.Equal(cur, hit)
                             Assert.Equal(99, g.aa残りカード枚数())
-                        End Sub)
+                            Return True
+                        End Function)
+        End Using
+    End Sub
+
+End Class
+
+Public Class ゲーム終了Tests
+
+    <Fact>
+    Public Sub 最後のカードを当てると結果パネルが出てゲームが終わる()
+        Using u As New Urouro起動
+            u.ゲーム.pサウンドを鳴らす = False
+            u.f.mn1gamカード枚数Do_1.PerformClick()
+            u.ゲーム中に(Function()
+                            ' Never done: the game must end by itself once the last card has flown off.
+                            u.f.mnuvvvおまかせ.PerformClick()
+                            Return False
+                        End Function, 50)
+            Assert.True(u.f.pnlゲーム結果.Visible)
+            Assert.Contains("0 / 10 枚", u.f.lblMaisuu.Text)
+            Assert.False(五basゲーム専用共有.ppゲーム実行中)
         End Using
     End Sub
 

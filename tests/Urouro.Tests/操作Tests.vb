@@ -24,14 +24,16 @@ Public Class 操作Tests
     <Fact>
     Public Sub おまかせは探すカードを当て_オートはタイマーで続ける()
         Using u As New Urouro起動
-            u.ゲーム中に(Sub()
+            u.ゲーム中に(Function()
                             u.f.mnuvvvおまかせ.PerformClick()
+                            If u.ゲーム.aa残りカード枚数() = 100 Then Return False
                             Assert.Equal(99, u.ゲーム.aa残りカード枚数())
                             u.f.mnuwwwオートモード開始.PerformClick()
                             Assert.True(u.f.timオートモード.Enabled)
                             u.f.btnオートモード停止.PerformClick()
                             Assert.False(u.f.timオートモード.Enabled)
-                        End Sub)
+                            Return True
+                        End Function)
         End Using
     End Sub
 

@@ -76,8 +76,8 @@ Partial Public Class ClsTelveLia
     End Function
 
     ''' <summary>
-    ''' 17300 sets every game property to its default, 17330 reads each from its "name=value" line
-    ''' and 17340 appends one line per property after CurIDX; the two picture dialogs then do theirs.
+    ''' The settings pass (17300 defaults, 17330 read, 17340 write) over every game property; the
+    ''' two picture dialogs then do theirs.
     ''' </summary>
     Friend Function aaプロパティ初期化_INI読出し書込みsub(ByRef プロパコマンド As Integer, ByRef ini配列() As String, ByRef CurIDX As Integer) As Boolean
         Dim wAry() As String = {""}
@@ -93,22 +93,7 @@ Partial Public Class ClsTelveLia
             Function(c, s) pかなカナゲーム用カード型を設定ダイアログの色_RW(c, 1, s), Function(c, s) pカードスピード_RW(c, s),
             Function(c, s) pサウンドあたりハズレ_RW(c, s), Function(c, s) pサウンドファイルの配列_RW(c, wAry, s),
             Function(c, s) pサウンドを鳴らす_RW(c, s), Function(c, s) pユーザーカードのデーター_RW(c, s)}
-        Select Case プロパコマンド
-            Case 17300
-                For Each p In props : p(17300, "") : Next
-            Case 17330
-                For i As Integer = 1 To UBound(ini配列)
-                    For Each p In props
-                        If InStr(ini配列(i), p(17200, "") & "=") = 1 Then p(17330, ini配列(i)) : Exit For
-                    Next
-                Next
-            Case 17340
-                For Each p In props
-                    CurIDX += 1
-                    If CurIDX > UBound(ini配列) Then Return True
-                    ini配列(CurIDX) = p(17340, "")
-                Next
-        End Select
+        If Not GMCOMプロパティ一覧_INI読出し書込み(プロパコマンド, ini配列, CurIDX, props) Then Return True
         gggbol = DlgFileカード用.aaプロパティ初期化_INI読出し書込みsub(プロパコマンド, ini配列, CurIDX)
         gggbol = DlgFileゲーム用.aaプロパティ初期化_INI読出し書込みsub(プロパコマンド, ini配列, CurIDX)
         Return True

@@ -474,9 +474,8 @@ Partial Public Class ClsPitapeta
 
 #Region "設定ファイル"
     ''' <summary>
-    ''' 17300 sets the shape table and every property to its default, 17330 reads each from its
-    ''' "name=value" line (the name as its 17340 line writes it), 17340 appends one line per
-    ''' property after CurIDX; the picture dialog then does its own.
+    ''' The settings pass (17300 also sets the shape table, then defaults; 17330 read; 17340
+    ''' write) over every game property; the picture dialog then does its own.
     ''' </summary>
     Friend Function aaプロパティ初期化_INI読出し書込みsub(ByRef プロパコマンド As Integer, ByRef ini配列() As String, ByRef CurIDX As Integer) As Boolean
         Dim wAry() As String = {""}
@@ -490,24 +489,8 @@ Partial Public Class ClsPitapeta
             Function(c, s) pゲームカードのサイズ変更比率_RW(c, s), Function(c, s) p残り枚数でカードサイズ変更_RW(c, s),
             Function(c, s) pサウンドを鳴らす_RW(c, s), Function(c, s) pサウンドファイル_RW(c, s),
             Function(c, s) pサウンドファイルを順次変更する_RW(c, s), Function(c, s) pサウンドファイルの配列_RW(c, wAry, s)}
-        Select Case プロパコマンド
-            Case 17300
-                gggbol = zzカード型データーの規定値設定()
-                For Each p In props : p(17300, "") : Next
-            Case 17330
-                For i As Integer = 1 To UBound(ini配列)
-                    For Each p In props
-                        Dim line As String = p(17340, "")
-                        If InStr(ini配列(i), Left(line, InStr(line, "="))) = 1 Then p(17330, ini配列(i)) : Exit For
-                    Next
-                Next
-            Case 17340
-                For Each p In props
-                    CurIDX += 1
-                    If CurIDX > UBound(ini配列) Then Return True
-                    ini配列(CurIDX) = p(17340, "")
-                Next
-        End Select
+        If プロパコマンド = 17300 Then gggbol = zzカード型データーの規定値設定()
+        If Not GMCOMプロパティ一覧_INI読出し書込み(プロパコマンド, ini配列, CurIDX, props) Then Return True
         gggbol = DlgFileゲーム用.aaプロパティ初期化_INI読出し書込みsub(プロパコマンド, ini配列, CurIDX)
         Return True
     End Function

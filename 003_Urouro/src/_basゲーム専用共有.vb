@@ -264,6 +264,32 @@ Module 五basゲーム専用共有
     End Function
 
     ''' <summary>
+    ''' The settings pass over a list of p…_RW properties: 17300 sets each to its default, 17330
+    ''' reads each from its "name=value" line (the name as its own 17340 line writes it), 17340
+    ''' appends one line per property after CurIDX. False when the lines ran out.
+    ''' </summary>
+    Public Function GMCOMプロパティ一覧_INI読出し書込み(ByVal プロパコマンド As Integer, ByRef ini配列() As String, ByRef CurIDX As Integer, ByVal props() As Func(Of Integer, String, String)) As Boolean
+        Select Case プロパコマンド
+            Case 17300
+                For Each p In props : p(17300, "") : Next
+            Case 17330
+                Dim names() As String = Array.ConvertAll(props, Function(p) Left(p(17340, ""), InStr(p(17340, ""), "=")))
+                For i As Integer = 1 To UBound(ini配列)
+                    For k As Integer = 0 To UBound(props)
+                        If InStr(ini配列(i), names(k)) = 1 Then props(k)(17330, ini配列(i)) : Exit For
+                    Next
+                Next
+            Case 17340
+                For Each p In props
+                    CurIDX += 1
+                    If CurIDX > UBound(ini配列) Then Return False
+                    ini配列(CurIDX) = p(17340, "")
+                Next
+        End Select
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Thins an outline: drops repeated points and the inner points of straight horizontal and
     ''' vertical runs; unless rClose, also a last point equal to the first. Returns the last index.
     ''' </summary>

@@ -174,9 +174,7 @@ Partial Public Class ClsPitapeta
             If ppゲーム実行中 Then
                 Dim N As Integer = p現在のカード枚数
                 Dim hdc As Integer = GetDC(.pctメイン.Image)
-                Dim hsrc As Integer = CreateCompatibleDC(0)
-                Dim hbmp As Integer = HbitmapFromImage(.pctBmp.Image)
-                Dim old As Integer = SelectObject(hsrc, hbmp)
+                Dim hsrc As Integer = GetDC(.pctBmp.Image)
                 Dim br背景 As Integer = CreateSolidBrush(pゲーム配色抜け背景), br枠 As Integer = CreateSolidBrush(pゲーム配色外枠)
                 For i As Integer = N + 1 To N + N
                     If Not mカード配列(i).当り削除ずみ Then zzカード一枚を描画(hdc, hsrc, i, 0, 0, br背景, br枠)
@@ -187,7 +185,7 @@ Partial Public Class ClsPitapeta
                 Next
                 If r描画しないカード <> 0 And (rDX <> 0 Or rDY <> 0) Then zzカード一枚を描画(hdc, hsrc, r描画しないカード, rDX, rDY, 0, br枠)
                 gggint = DeleteObject(br背景) : gggint = DeleteObject(br枠)
-                gggint = SelectObject(hsrc, old) : gggint = DeleteObject(hbmp) : gggint = DeleteDC(hsrc)
+                gggint = ReleaseDC(0, hsrc)
                 gggint = ReleaseDC(0, hdc)
             End If
             .pctメイン.Invalidate()

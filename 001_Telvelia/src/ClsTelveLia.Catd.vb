@@ -105,7 +105,7 @@ Partial Public Class ClsTelveLia
         Return UBound(mgAry)
       Case 17450 : Return Ⅹ文を配列から作成(mgAry, "|**|")
       Case 17460
-        If InStr(rAryDataStr, ":\") = 0 Then  '簡易チェック
+        If InStr(rAryDataStr, ":\") + InStr(rAryDataStr, "/") = 0 Then  '簡易チェック
           pサウンドファイルの配列_RW(17300, gggstrary, "")
           rAryDataStr = Ⅹ文を配列から作成(mgAry, "|**|")
         End If

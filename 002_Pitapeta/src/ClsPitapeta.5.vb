@@ -307,7 +307,7 @@ Partial Public Class ClsPitapeta
 				pサウンドファイルの配列_RW = ⅩIniデーター文_RW(ジェネラルプロパティーINI設定, "pサウンドファイルの配列", strAry)
 			Case ジェネラルプロパティーINI
 				Dim str As String = ⅩIniデーター文_RW(ジェネラルプロパティーINI, , rAryDataStr)
-				If InStr(str, ":\") = False Then
+				If InStr(str, ":\") + InStr(str, "/") = False Then
 					str = pサウンドファイルDEF
 				End If
 				pサウンドファイルの配列_RW = pサウンドファイルの配列_RW(ジェネラルプロパティー分割して使用中データーへ, wAry, str)

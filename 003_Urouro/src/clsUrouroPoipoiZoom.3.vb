@@ -389,7 +389,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
                 pサウンドファイルの配列_RW = ⅩIniデーター文_RW(17340, "pサウンドファイルの配列", str変換)
             Case 17330
                 strFile = ⅩIniデーター文_RW(17330, "", rAryDataStr)
-                If InStr(strFile, ":\") = 0 Then
+                If InStr(strFile, ":\") + InStr(strFile, "/") = 0 Then
                     strFile = pサウンドファイルDEF
                 End If
 

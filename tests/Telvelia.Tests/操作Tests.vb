@@ -95,6 +95,24 @@ Public Class 操作Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub サウンド設定に落としたファイルは次の起動でもリストにある()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "telvelia_drop.wav")
+        IO.File.Copy(五basゲーム専用共有.GMCOMアプリフォルダ("\") & "あたり.wav", file, True)
+        Using u As New Telvelia起動
+            u.f.mn3optサウンド設定Dlg表示.PerformClick()
+            Dim dlg = Application.OpenForms.OfType(Of frmDlgSoundKana)().Single()
+            Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy)
+            GetType(frmDlgSoundKana).GetMethod("lst音_DragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, {dlg.lst音, e})
+            Assert.Contains(file, dlg.lst音.Items.Cast(Of String)())
+            dlg.Close()
+        End Using
+        Using u As New Telvelia起動(True)
+            u.f.mn3optサウンド設定Dlg表示.PerformClick()
+            Assert.Contains(file, Application.OpenForms.OfType(Of frmDlgSoundKana)().Single().lst音.Items.Cast(Of String)())
+        End Using
+    End Sub
+
 End Class
 
 Public Class カードショー順序Tests

@@ -481,6 +481,9 @@ Friend Class ClsCardShow
                         wmapStep1X = 12 / pショーカードのスピード
                         wSleepMS = CInt(wmapStep1X ^ 2)
                         Sleep(wSleepMS)
+                        mDoEventsCall = True
+                        Application.DoEvents()
+                        mDoEventsCall = False
                         wZoom2 = False
                         wCard0msg = False
 
@@ -621,6 +624,7 @@ StepLoopEnd:
         Return True
 Step999:
         gggbol = aaカードショー開始と停止_SUB_BMP削除もしあれば(現在のカードBMP)
+        frmMain.Close()
 
 
         Return True

@@ -570,6 +570,7 @@ exitDO:
 						Next Ptn
 				End Select
 				If gmアプリ終了する Then
+					frmMain.Close()
 					aaスイスイとユラユラ実行の開始と停止 = True
 					Exit Function
 				Else

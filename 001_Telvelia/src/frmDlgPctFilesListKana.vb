@@ -260,7 +260,7 @@ Public Class frmDlgPctFilesListKana
     End Sub
     Private Sub mn900閉じる_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mn900閉じる.Click
 
-        frmDlgPctFilesListKana_FormClosing(Nothing, Nothing)
+        Me.Close() ' ends ShowDialog through FormClosing; only hiding a modal dialog leaves its owner disabled under Mono
 
     End Sub
     Private Sub mn000ファイルメニュー_Click(sender As Object, e As EventArgs) Handles mn000ファイルメニュー.Click

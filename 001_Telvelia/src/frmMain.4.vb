@@ -157,6 +157,8 @@ Partial Public Class frmMain
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         五basCOMgame.qqqqq("▼ frmMain_FormClosing ▼▼▼▼▼▼▼▼▼▼")
+        ' Asked from inside a running card show or スイスイ loop: the loop ends first and closes the window after it.
+        If (ppカードショー実行中 Or ppスイスイフラフラ_いずれかあるいは両方_を実行中) And Not gmアプリ終了する Then gmアプリ終了する = True : e.Cancel = True : Exit Sub
 
         ' The value read on entry is written back at the end, so the steps in between leave the
         ' close decision as it was.

@@ -53,6 +53,11 @@ Partial Public Class frmMain
             Case "frmMain_SizeChanged"
                 frmMain_ResizeEnd(Nothing, Nothing)
             Case "フォームマウスイベント処理_GameEnd"
+                ' The last pair ends the game as the game's own stop does (as Urouro's game end); the result panel stays.
+                ppゲーム実行中 = False
+                ppゲームクリア状態 = True
+                gggbol = イベントgAppEventMaker.MakeEventタイマーのオンオフonスイスイonff(5540, False)
+                gggstr = イベントgAppEventMaker.MakeEventゲーム開始と停止(False, "")
                 Select Case pゲーム終了時の自動実行モード
                     Case 1 : gggbol = aaカードショー実行(0)
                     Case 2 : ooスイスイ.aaスイスイとユラユラ実行の開始と停止(1, True)
@@ -140,6 +145,7 @@ Partial Public Class frmMain
 
     Private Sub mnbbb最大化_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnbbb最大化.Click
         gggbol = ⅩForms_最大化_標準化_メニュー操作(1, Me, mnbbb最大化)
+        frmMain_ResizeEnd(Nothing, Nothing)
     End Sub
 #End Region
 

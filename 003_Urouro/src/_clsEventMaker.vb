@@ -133,7 +133,7 @@ Public Class 五clsEventMaker
 
     ''' <summary>
     ''' Sets the eight スイスイ/ユラユラ menu entries of one window (any may be Nothing) from the running
-    ''' state: the run entries while nothing of theirs runs, the stop entries while it runs, the
+    ''' state: the run entries while nothing of theirs runs, the stop entries (shown only then) while it runs, the
     ''' dialog entry while its dialog (5542) is hidden, the picture entry while both are stopped.
     ''' </summary>
     Public Function スイスイとユラユラ開始と停止_共通処理(ByVal rフォーム名 As String,
@@ -145,11 +145,11 @@ Public Class 五clsEventMaker
         Dim bスイスイ As Boolean = ppスイスイ実行中 Or ppスイスイandユラユラ実行中
         Dim bユラユラ As Boolean = ppユラユラ実行中 Or ppスイスイandユラユラ実行中
         If mnスイスイとユラユラを実行 IsNot Nothing Then mnスイスイとユラユラを実行.Enabled = Not ppスイスイandユラユラ実行中
-        If mnスイスイとユラユラすべて停止 IsNot Nothing Then mnスイスイとユラユラすべて停止.Enabled = Not b停止
+        If mnスイスイとユラユラすべて停止 IsNot Nothing Then mnスイスイとユラユラすべて停止.Enabled = Not b停止 : mnスイスイとユラユラすべて停止.Visible = Not b停止
         If mnスイスイ実行 IsNot Nothing Then mnスイスイ実行.Enabled = Not bスイスイ
-        If mnスイスイ停止 IsNot Nothing Then mnスイスイ停止.Enabled = bスイスイ
+        If mnスイスイ停止 IsNot Nothing Then mnスイスイ停止.Enabled = bスイスイ : mnスイスイ停止.Visible = bスイスイ
         If mnユラユラ実行 IsNot Nothing Then mnユラユラ実行.Enabled = Not bユラユラ
-        If mnユラユラ停止 IsNot Nothing Then mnユラユラ停止.Enabled = bユラユラ
+        If mnユラユラ停止 IsNot Nothing Then mnユラユラ停止.Enabled = bユラユラ : mnユラユラ停止.Visible = bユラユラ
         If mnスイスイとユラユラを表示 IsNot Nothing Then mnスイスイとユラユラを表示.Enabled = Not フォームの表示消去_設定と取得(0, 5542, False)
         If mnスイスイ画像を設定 IsNot Nothing Then mnスイスイ画像を設定.Enabled = b停止
         Return True

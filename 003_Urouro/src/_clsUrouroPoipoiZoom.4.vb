@@ -29,13 +29,13 @@ Partial Public Class 五clsUrouroPoipoiZoom
             Case ﾌﾟﾛﾊﾟ.定数.グループ設定読込
                 f = m_pゲームカードのサイズ
                 '少し小さいならインデックスenumは1
-                If f <= 0.6 Then
+                If f <= 0.6F Then
                     index = 0
-                ElseIf f <= 0.7 Then
+                ElseIf f <= 0.7F Then
                     index = 1
-                ElseIf f <= 0.8 Then
+                ElseIf f <= 0.8F Then
                     index = 2
-                ElseIf f <= 0.9 Then
+                ElseIf f <= 0.9F Then
                     index = 3
                 Else
                     index = 4

@@ -48,6 +48,7 @@ Public Class 四frmDlgUseCardSelect
 
     Private Sub 四frmDlgUseCardSelect_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
         qqqqq("四frmDlgUseCardSelect_Disposed")
+        イベントgAppEventMaker = Nothing
 
         frmMain.frmDlgUseCardSelect_User_s_DisPose(mMe_gmDlgID)
     End Sub

@@ -38,6 +38,8 @@ Partial Public Class frmMain
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles MyBase.FormClosing
         If ooウロウロ Is Nothing Then Exit Sub
+        ' Asked from inside a running game loop: the loop ends first, and ゲームを開始 closes after it has returned.
+        If ppゲーム実行中 And Not gmアプリ終了する Then gmアプリ終了する = True : e.Cancel = True : Exit Sub
         gggbol = ooウロウロ.aaゲームの停止()
         Dim iniData As String() = {""}
         gggbol = aaプロパティ初期化_INI読出し書込み(17340, iniData)
@@ -92,6 +94,7 @@ Partial Public Class frmMain
     Friend Sub mn1gamゲームを開始_Click(sender As Object, e As EventArgs) Handles mn1gamゲームを開始.Click
         If gmアプリ終了する Or ppゲーム実行中 Then Exit Sub
         gggbol = ooウロウロ.aaゲームの開始()
+        If gmアプリ終了する Then Me.Close()
     End Sub
 
     Friend Sub mn1gamゲームストップ_Click(sender As Object, e As EventArgs) Handles mn1gamゲームストップ.Click

@@ -39,6 +39,25 @@ Public Class Telvelia起動
         Assert.True(ゲーム.aaフォームマウスイベント処理(1, 1, f.pctCard00, f.pctCard01, False))
     End Sub
 
+    ''' <summary>
+    ''' Plays a 20-card game to its end with the given 自動実行 choice (1 card show, 2 スイスイ, 3 nothing),
+    ''' then lets the events run until the game's end has been handed on (TimEventOn) and returns.
+    ''' </summary>
+    Public Sub 最後の組まで(ByVal r自動実行 As Integer)
+        ゲーム.pサウンドを鳴らす = False
+        ゲーム.pカードスピード = 4
+        ゲーム.pカード移動の軌跡を残す = 0
+        f.pゲーム終了時の自動実行モード = r自動実行
+        配る(1)
+        For n As Integer = 1 To 19 Step 2
+            カードをクリック(n) : カードをクリック(n + 1) : 次のクリック()
+        Next
+        Dim sw = Diagnostics.Stopwatch.StartNew()
+        Do
+            Application.DoEvents()
+        Loop While f.TimEventOn.Enabled AndAlso sw.ElapsedMilliseconds < 5000
+    End Sub
+
     ''' <summary>A point inside card n that no card drawn after it covers (read from the game's private card table).</summary>
     Private Function カードの点(ByVal n As Integer) As Point
         Dim fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance

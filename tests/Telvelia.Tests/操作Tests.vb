@@ -81,6 +81,47 @@ Public Class 操作Tests
     End Sub
 
     <Fact>
+    Public Sub スイスイ中の終了はループが止まってから閉じる()
+        Using u As New Telvelia起動
+            Dim openAfterExit As Boolean = False
+            Dim t As New Timer With {.Interval = 800}
+            AddHandler t.Tick, Sub()
+                                   t.Stop()
+                                   u.f.mn8このアプリを終了.PerformClick()
+                                   openAfterExit = Not u.f.IsDisposed
+                               End Sub
+            t.Start()
+            u.f.mn8スイスイ実行.PerformClick()
+            Assert.True(openAfterExit)
+            Assert.True(u.f.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub カード用ファイルのダイアログを閉じるとメニューが使える()
+        Using u As New Telvelia起動
+            Dim t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   t.Stop()
+                                   Application.OpenForms.OfType(Of frmDlgPctFilesListKana)().Single().mn900閉じる.PerformClick()
+                               End Sub
+            t.Start()
+            u.f.mn1gameカード用ファイルを設定.PerformClick()
+            Assert.True(u.f.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 最大化から標準化すると絵がその大きさで戻る()
+        Using u As New Telvelia起動
+            u.f.mnbbb最大化.PerformClick()
+            u.f.mnbbb最大化.PerformClick()
+            Assert.True(u.f.pctメイン.Visible)
+            Assert.Equal(New Size(u.f.ClientSize.Width, u.f.ClientSize.Height - u.f.pctメイン.Top), u.f.pctメイン.Image.Size)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 設定は終了時に書かれ次の起動で読まれる()
         Using u As New Telvelia起動
             u.f.mn1gameヒント表示Do_4.PerformClick()

@@ -40,3 +40,19 @@ Public Class ゲーム終了Tests
     End Sub
 
 End Class
+
+Public Class ゲーム中の終了Tests
+
+    <Fact>
+    Public Sub ゲーム中の終了はゲームのループが戻ってから閉じる()
+        Using u As New Urouro起動
+            u.ゲーム中に(Function()
+                            u.f.mn1gameこのアプリを終了.PerformClick()
+                            Assert.False(u.f.IsDisposed)
+                            Return True
+                        End Function)
+            Assert.True(u.f.IsDisposed)
+        End Using
+    End Sub
+
+End Class

@@ -7,6 +7,7 @@ Public Class 操作Tests
             u.f.mn1gamカード枚数Do_2.PerformClick()
             u.f.mn3optオプション設定Dlg表示.PerformClick()
             Dim dlg = Application.OpenForms.OfType(Of frmDlgOptionUrouro)().Single()
+            Assert.Equal("ふつう", dlg.lstカードのサイズ.Text)
             dlg.lstカードスピード.SelectedIndex = 0
             Assert.Equal(3, u.f.p基本モード)
             Assert.Equal(2, u.ゲーム.pカード枚数)
@@ -94,6 +95,21 @@ Public Class 操作Tests
         Using u As New Urouro起動(True)
             u.f.mn3optサウンド設定Dlg表示.PerformClick()
             Assert.Contains(file, Application.OpenForms.OfType(Of 四frmDlgSound)().Single().lst音.Items.Cast(Of String)())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub カード型設定を閉じた後もユーザーカードを保存できる()
+        Using u As New Urouro起動
+            u.f.mn3optゲーム用カード型を設定.PerformClick()
+            Application.OpenForms.OfType(Of 四frmDlgUseCardSelect)().Single().Close()
+            u.f.mn3optユーザーカードの編集.PerformClick()
+            Dim dlg = Application.OpenForms.OfType(Of 四frmDlgUserCardMake)().Single()
+            dlg.txtタイトル.Text = "ほし"
+            dlg.btn保存.PerformClick()
+            Dim rec As String = ""
+            u.ゲーム.aaカード型データー読み書き(1005, rec, 1)
+            Assert.Contains("ほし", rec)
         End Using
     End Sub
 

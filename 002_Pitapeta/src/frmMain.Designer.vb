@@ -94,8 +94,8 @@
         'mn1gameカード枚数指定Do_3
         '
         Me.mn1gameカード枚数指定Do_3.Name = "mn1gameカード枚数指定Do_3"
-        Me.mn1gameカード枚数指定Do_3.Tag = "80"
-        Me.mn1gameカード枚数指定Do_3.Text = "　　　　　　　８０ 枚 (&3)"
+        Me.mn1gameカード枚数指定Do_3.Tag = "81"
+        Me.mn1gameカード枚数指定Do_3.Text = "　　　　　　　８１ 枚 (&3)"
         '
         'mn1gameカード枚数指定Do_4
         '
@@ -115,6 +115,7 @@
         '
         'mn1gameカードの重なりを減らす
         '
+        Me.mn1gameカードの重なりを減らす.Checked = True
         Me.mn1gameカードの重なりを減らす.Name = "mn1gameカードの重なりを減らす"
         Me.mn1gameカードの重なりを減らす.Text = "カードの重なりを減らす"
         '

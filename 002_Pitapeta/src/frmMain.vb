@@ -280,7 +280,7 @@ Partial Public Class frmMain
 #End Region
 
 #Region "イベント"
-    ''' <summary>While a game runs, the picture menus that would restart it are closed.</summary>
+    ''' <summary>While a game runs, 次の画像に切り替え and おまかせ are open; a stopped game closes them.</summary>
     Private Sub イベントgAppEventMaker_ゲーム開始と停止(ByVal r開始True停止False As Boolean, ByRef wOptionRetStr As String) Handles イベントgAppEventMaker.ゲーム開始と停止
         mn1gameゲーム画像を次の画像に切り替え.Enabled = r開始True停止False
         mnvvvおまかせ.Enabled = r開始True停止False

@@ -31,6 +31,19 @@ Public Class ゲームTests
     End Sub
 
     <Fact>
+    Public Sub 初めての起動で既定の枚数と重なりを減らすに印があり_次の起動でも同じ()
+        Using u As New Pitapeta起動
+            Assert.Equal(81, u.ゲーム.p現在のカード枚数)
+            Assert.True(u.f.mn1gameカード枚数指定Do_3.Checked)
+            Assert.True(u.f.mn1gameカードの重なりを減らす.Checked)
+        End Using
+        Using u As New Pitapeta起動(True)
+            Assert.Equal(81, u.ゲーム.p現在のカード枚数)
+            Assert.True(u.f.mn1gameカード枚数指定Do_3.Checked)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub 設定は終了時に書かれ次の起動で読まれる()
         Using u As New Pitapeta起動
             u.f.mn1gameカード枚数指定Do_2.PerformClick()

@@ -293,10 +293,47 @@ Partial Module 五basCOMgame
         If c Is Nothing Then Return 0
         Dim r As Region = GdiRgnOf(hRgn)
         c.Region = If(r Is Nothing, Nothing, r.Clone())
+        X11Shape(c, r)
         If r IsNot Nothing Then DeleteObject(hRgn)
         If bRedraw Then c.Invalidate()
         Return 1
     End Function
+
+    ' Under X11 Mono's Control.Region only clips the control's painting, and the rest of its window
+    ' shows a plain background: the X shape extension makes the window itself that shape.
+    <StructLayout(LayoutKind.Sequential)> Private Structure XRectangle
+        Public X, Y As Short, Width, Height As UShort
+    End Structure
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XQueryTree Lib "libX11.so.6" (ByVal d As IntPtr, ByVal w As IntPtr, ByRef root As IntPtr, ByRef parent As IntPtr, ByRef children As IntPtr, ByRef n As Integer) As Integer
+    Private Declare Function XFree Lib "libX11.so.6" (ByVal p As IntPtr) As Integer
+    Private Declare Function XFlush Lib "libX11.so.6" (ByVal d As IntPtr) As Integer
+    Private Declare Sub XShapeCombineRectangles Lib "libXext.so.6" (ByVal d As IntPtr, ByVal w As IntPtr, ByVal kind As Integer, ByVal x As Integer, ByVal y As Integer, ByVal r() As XRectangle, ByVal n As Integer, ByVal op As Integer, ByVal ordering As Integer)
+    Private Declare Sub XShapeCombineMask Lib "libXext.so.6" (ByVal d As IntPtr, ByVal w As IntPtr, ByVal kind As Integer, ByVal x As Integer, ByVal y As Integer, ByVal mask As IntPtr, ByVal op As Integer)
+    Private x11Display As IntPtr
+
+    ''' <summary>Shapes the X window that holds control c (the parent of its client window) to r; Nothing takes the shape off.</summary>
+    Private Sub X11Shape(ByVal c As Control, ByVal r As Region)
+        If Environment.OSVersion.Platform <> PlatformID.Unix Then Exit Sub
+        Try
+            If x11Display = IntPtr.Zero Then x11Display = XOpenDisplay(IntPtr.Zero)
+            Dim root, whole, children As IntPtr, n As Integer
+            If x11Display = IntPtr.Zero OrElse XQueryTree(x11Display, c.Handle, root, whole, children, n) = 0 Then Exit Sub
+            If children <> IntPtr.Zero Then XFree(children)
+            If r Is Nothing Then
+                XShapeCombineMask(x11Display, whole, 0, 0, 0, IntPtr.Zero, 0)
+            Else
+                Dim scans() As RectangleF = r.GetRegionScans(New Matrix())
+                Dim rs(scans.Length - 1) As XRectangle
+                For i As Integer = 0 To scans.Length - 1
+                    rs(i) = New XRectangle With {.X = CShort(scans(i).X), .Y = CShort(scans(i).Y), .Width = CUShort(scans(i).Width), .Height = CUShort(scans(i).Height)}
+                Next
+                XShapeCombineRectangles(x11Display, whole, 0, 0, 0, rs, rs.Length, 0, 0)
+            End If
+            XFlush(x11Display)
+        Catch ex As DllNotFoundException
+        End Try
+    End Sub
 #End Region
 
 #Region "objects and device contexts"
@@ -618,7 +655,7 @@ Partial Module 五basCOMgame
         If w < 0 Then x += w : w = -w
         If h < 0 Then y += h : h = -h
         Try
-            If code = &HCC OrElse dc.Bmp Is Nothing Then
+            If code = &HCC OrElse dc.Bmp Is Nothing AndAlso dc.Window Is Nothing Then
                 If Not useDst AndAlso Not usePat AndAlso code <> &HCC Then
                     Dim c As Color = If(code = 0, Color.Black, Color.White)
                     block = New Bitmap(w, h, PixelFormat.Format32bppArgb)
@@ -645,7 +682,14 @@ Partial Module 五basCOMgame
             Using dblock As New Bitmap(w, h, PixelFormat.Format32bppArgb)
                 Using g As Graphics = Graphics.FromImage(dblock)
                     g.CompositingMode = CompositingMode.SourceCopy
-                    g.DrawImage(dc.Bmp, New Rectangle(0, 0, w, h), x, y, w, h, GraphicsUnit.Pixel)
+                    If dc.Bmp Is Nothing Then
+                        ' A window: its pixels as shown, read only inside the window and the screen (X refuses reads past the screen).
+                        Dim o As Point = dc.Window.PointToScreen(New Point(x, y))
+                        Dim r As Rectangle = Rectangle.Intersect(dc.Window.RectangleToScreen(Rectangle.Intersect(New Rectangle(x, y, w, h), dc.Window.ClientRectangle)), SystemInformation.VirtualScreen)
+                        If r.Width > 0 AndAlso r.Height > 0 Then g.CopyFromScreen(r.Location, New Point(r.X - o.X, r.Y - o.Y), r.Size)
+                    Else
+                        g.DrawImage(dc.Bmp, New Rectangle(0, 0, w, h), x, y, w, h, GraphicsUnit.Pixel)
+                    End If
                 End Using
                 Dim dd As BitmapData = Nothing
                 Dim d() As Integer = GdiPixels(dblock, dd)
@@ -740,6 +784,9 @@ Partial Module 五basCOMgame
     ''' <summary>Opens the file (or runs the program) as the desktop does; above 32 on success.</summary>
     Public Function ShellExecute(ByVal hWnd As Long, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
         Try
+            ' A local document goes to the desktop's opener, its path in this system's form (Mono would try to run the file itself).
+            Dim f As String = lpFile.Replace("\"c, IO.Path.DirectorySeparatorChar), opener As String = ""
+            If FindExecutable(f, "", opener) = 42 Then lpParameters = """" & f & """" : lpFile = opener.TrimEnd(Chr(0))
             Dim psi As New ProcessStartInfo(lpFile, If(lpParameters, "")) With {.UseShellExecute = True}
             If Not String.IsNullOrEmpty(lpDirectory) Then psi.WorkingDirectory = lpDirectory
             Dim p As Process = Process.Start(psi)

@@ -166,6 +166,7 @@ Partial Public Class ClsPitapeta
     ''' r描画しないカード (0: none) is left out (it is being dragged); rDX, rDY move it when given.
     ''' </summary>
     Private Function zzカード描画(ByVal r描画しないカード As Integer, ByVal rDX As Integer, ByVal rDY As Integer) As Boolean
+        If r描画しないカード = 0 Then r描画しないカード = mドラッグ中のカード ' a repaint during a drag leaves the dragged piece out too
         With frmMain
             If .pctメイン.Image Is Nothing OrElse mImg現在サイズGray Is Nothing Then Return False
             Using g As Graphics = Graphics.FromImage(.pctメイン.Image)

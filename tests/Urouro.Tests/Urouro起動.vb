@@ -12,6 +12,7 @@ Public Class Urouro起動
     Public Sub New(Optional ByVal r設定を残す As Boolean = False)
         If Not r設定を残す Then IO.File.Delete(五basゲーム専用共有.GMCOMアプリフォルダ("\") & "ウロウロ.ini")
         五basゲーム専用共有.gAppEventMaker = Nothing
+        五basゲーム専用共有.ppゲーム実行中 = False ' as in a new process (an exit during a game leaves it set)
         f = Global.Urouro.My.MyProject.Forms.frmMain
         f.Show()
         Application.DoEvents()

@@ -219,7 +219,8 @@ Partial Module 五basCOMgame
         Select Case nCombineMode
             Case RGN_AND : r.Intersect(b)
             Case RGN_OR : r.Union(b)
-            Case RGN_XOR : r.Xor(b)
+            Case RGN_XOR ' the union less the intersection: libgdiplus's Xor is wrong for regions of rectangles
+                Dim i As Region = a.Clone() : i.Intersect(b) : r.Union(b) : r.Exclude(i) : i.Dispose()
             Case RGN_DIFF : r.Exclude(b)
             Case RGN_COPY
             Case Else : r.Dispose() : Return 0

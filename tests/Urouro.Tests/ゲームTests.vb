@@ -19,6 +19,16 @@ Public Class ゲームTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub 十字形カードの枠は縁だけで中は空く()
+        Using u As New Urouro起動
+            Dim body, frame As Integer
+            Assert.True(u.ゲーム.aaゲームカード型リージョンを作る(False, 6, 120, 120, body, frame))
+            Assert.NotEqual(0, 五basCOMgame.PtInRegion(frame, 60, 1))
+            Assert.Equal(0, 五basCOMgame.PtInRegion(frame, 60, 60))
+        End Using
+    End Sub
+
 End Class
 
 Public Class ゲーム終了Tests

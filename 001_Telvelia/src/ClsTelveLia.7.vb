@@ -158,8 +158,11 @@ Partial Public Class ClsTelveLia
 
     Friend Sub mn3optゲーム用カード型を切替_Click(ByVal rOwner As Form)
         If gmアプリ終了する = False Then
-            かなカナゲーム用カード型選択変更Dlg = New frmDlgカード型カレント選択
-            かなカナゲーム用カード型選択変更Dlg.Show()
+            If 1 = GMCOM_ダイアログモードレス表示チェック(かなカナゲーム用カード型選択変更Dlg) Then
+                かなカナゲーム用カード型選択変更Dlg = New frmDlgカード型カレント選択
+                かなカナゲーム用カード型選択変更Dlg.Owner = rOwner
+                かなカナゲーム用カード型選択変更Dlg.Show()
+            End If
         End If
     End Sub
 

@@ -101,6 +101,7 @@ Partial Public Class ClsTelveLia
                                 DeleteObject(BmpOld1)
                             End If
                         End If
+                        DeleteObject(BmpMask0)
                     End If
 
                     ' RC is True only when the picture copy succeeded; a failure at any earlier

@@ -189,11 +189,11 @@ Public Class 五clsColorSet2401 : Implements IDisposable
                         ' not paint.
                         Enabled = rEnabled ''#
                         MainPich234 = rMainPich234 ''#
-                        GradationBoxSize = rGradationBoxSize ''#
+                        mGradationBoxSize = rGradationBoxSize ''#
                         GradationPich = rGradationPich ''#
                         OutSideLineColor = rOutSideLineColor ''#
-                        OutSideLineWidth = rOutSideLineWidth ''#
-                        FrameWidth = rFrameWidth ''#
+                        mOutSideLineWidth = rOutSideLineWidth ''#
+                        mFrameWidth = rFrameWidth ''#
                         CurMainColor = rCurMainColor ''#
                         Make_1_Del_2 = Make_Del(1, rParent, rLeft, rTop, rWidth, rHeight)
                     Else
@@ -325,6 +325,7 @@ Public Class 五clsColorSet2401 : Implements IDisposable
                     mPCB.Image = New System.Drawing.Bitmap(wWidth, wHeight)
 
                     m選択枠の設定原因 = False
+                    m描画呼び出し原因 = 0
 
                     cc1 += 1
                 End If
@@ -374,6 +375,7 @@ Public Class 五clsColorSet2401 : Implements IDisposable
                 mPCB.Refresh()
 
             End If
+            wGraphics.Dispose()
 
         End If
 
@@ -1449,6 +1451,7 @@ GKGK:
                     wGraphicsA.ReleaseHdc(hdc)
                 End If
                 wGraphicsA.Flush()
+                wGraphicsA.Dispose()
                 hdc = Nothing
 
             End If
@@ -1463,6 +1466,7 @@ GKGK:
         Catch ex As Exception
             If Not (wGraphicsA Is Nothing) Then
                 If (hdc = Nothing) = False Then wGraphicsA.ReleaseHdc(hdc)
+                wGraphicsA.Dispose()
                 hdc = Nothing
             End If
             MsgBox(ex.Message)
@@ -1488,6 +1492,7 @@ GKGK:
                 wGraphics.ReleaseHdc(wHdc)
             End If
             wGraphics.Flush()
+            wGraphics.Dispose()
 
         End If
 
@@ -1797,7 +1802,7 @@ GKGK:
 
             If (ⅩRectCopyOrMake(wRC1, rc, left, Top, wd, ht) = False) Then Exit Function
 
-            If 色をぼかす_Enabled_Off Then Ⅹ色をぼかすOnEnabledOff(False, color)
+            If 色をぼかす_Enabled_Off Then color = Ⅹ色をぼかすOnEnabledOff(False, color)
 
             hBr1 = CreateSolidBrush(Ⅹ色LONG値(color))
 

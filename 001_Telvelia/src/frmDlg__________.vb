@@ -115,7 +115,9 @@ FuncEND:
 #End Region
 
     Private Sub frmDlgカード型カレント選択_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        gggbol = イベントgAppEventMaker.MakeEventフォームの表示消去(Me.mMe_gmDlgID, False)
+        If Not イベントgAppEventMaker Is Nothing Then
+            gggbol = イベントgAppEventMaker.MakeEventフォームの表示消去(Me.mMe_gmDlgID, False)
+        End If
     End Sub
 
     Private Sub m口口口_カードデーターをください(ByRef wIsOK As Boolean, rカード型IDX As Integer, rセル幅 As Integer, rセル高 As Integer, _

@@ -357,8 +357,8 @@ Partial Public Class ClsPitapeta
                     ' Each pass grows the size by about 1.25 times until both sides reach at least
                     ' cさかな形 (16); for example, 12 becomes 15.
                     Do While dxAdd < cさかな形 Or dyAdd < cさかな形
-                        dxAdd = CInt(dxAdd * 2.5 \ 2)    'カードサイズ変更　倍率　小数点以下を切り捨て
-                        dyAdd = CInt(dyAdd * 2.5 \ 2)
+                        dxAdd = Math.Max(dxAdd + 1, CInt(dxAdd * 2.5 \ 2))    'カードサイズ変更　倍率　小数点以下を切り捨て
+                        dyAdd = Math.Max(dyAdd + 1, CInt(dyAdd * 2.5 \ 2))
                     Loop
                     ' Sizes are rounded down to even, so 19 becomes 18 and halving them for
                     ' centring stays exact.

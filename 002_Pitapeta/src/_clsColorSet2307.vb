@@ -214,6 +214,7 @@ Friend Class 五clsColorSet2307
                 w色見心g.ReleaseHdc(w色見心hdc)
                 mPCB.Refresh()
             End If
+            w色見心g.Dispose()
         End If
         Return w神IsOK
     End Function
@@ -326,7 +327,7 @@ Friend Class 五clsColorSet2307
                 ' window. That, and the starting -1 when no DC is obtained, are filtered by ccc >=
                 ' 0. Background and gaps are painted with cLineColor, so those pixels are never
                 ' picked.
-                If ccc <> cLineColor And ccc >= 0 Then
+                If ccc <> cLineColor And ccc >= 0 And Not (rDown1_Move2_Up3 = 3 And ⅩRect内にXY座標がある(X, Y, mRects(0))) Then
                     ccc = MouseEvent_SUB(rDown1_Move2_Up3, X, Y, ccc)
                     ' On Down and Move the picked color is returned at once. On Up, processing
                     ' continues with the release handling below.
@@ -746,7 +747,7 @@ Friend Class 五clsColorSet2307
         If hDC = 0 Then
             Return False
         End If
-        If mImgWD = mPCB.Image.Width Or mImgHT = mPCB.Image.Height Then
+        If mImgWD <> mPCB.Image.Width Or mImgHT <> mPCB.Image.Height Or m描画呼び出し原因 = c原因再計算と中心部の描画は不要 Then
             m描画呼び出し原因 = 0
         End If
         mImgWD = mPCB.Image.Width
@@ -1161,6 +1162,7 @@ Friend Class 五clsColorSet2307
                         w色見心g.ReleaseHdc(CType(hdc, IntPtr))
                     End If
                     w色見心g.Flush()
+                    w色見心g.Dispose()
                     hdc = 0
                 End If
             End If
@@ -1196,6 +1198,7 @@ Friend Class 五clsColorSet2307
             End If
             ' これをしないと MainPCに反映される前に終わることがある
             w色見心g.Flush()
+            w色見心g.Dispose()
         End If
         mPCB.Refresh()
         Return ret

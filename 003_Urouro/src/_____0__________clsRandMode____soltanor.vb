@@ -83,13 +83,14 @@ Friend Class 五clsRandMode
         Dim w最大X As Single = rc移動範囲幅 - 五basCOMgame.ⅩRect幅(移動体.rc移動体)
         Dim w最大Y As Single = rc移動範囲高 - 五basCOMgame.ⅩRect高(移動体.rc移動体)
 		
-		' Nudges the centre 1 px at a time and returns only once the point lies strictly between 0
-		' and the area size minus the card size in each axis.
+		' Nudges the centre 1 px at a time and returns once the point lies strictly between 0
+		' and the area size minus the card size in each axis, or within 1 px of 0 when that
+		' range is too narrow.
 		While True
 			移動体.現在の点X = 移動体.軌道円中心X + 移動体.軌道円半径 * System.Math.Cos(移動体.現在の角ラジアン)
 			If 移動体.現在の点X <= 0 Then
 				移動体.軌道円中心X = 移動体.軌道円中心X + 1
-			ElseIf 移動体.現在の点X >= w最大X Then 
+			ElseIf 移動体.現在の点X >= w最大X And 移動体.現在の点X > 1 Then 
 				移動体.軌道円中心X = 移動体.軌道円中心X - 1
 			Else
 				Exit While
@@ -101,7 +102,7 @@ Friend Class 五clsRandMode
 			移動体.現在の点Y = 移動体.軌道円中心Y - 移動体.軌道円半径 * System.Math.Sin(移動体.現在の角ラジアン)
 			If 移動体.現在の点Y <= 0 Then
 				移動体.軌道円中心Y = 移動体.軌道円中心Y + 1
-			ElseIf 移動体.現在の点Y >= w最大Y Then 
+			ElseIf 移動体.現在の点Y >= w最大Y And 移動体.現在の点Y > 1 Then 
 				移動体.軌道円中心Y = 移動体.軌道円中心Y - 1
 			Else
 				Exit While
@@ -267,7 +268,7 @@ Friend Class 五clsRandMode
 			'開始点に一番近い軌道円の点に向かうことにする
 			.現在の角ラジアン = w初期角度ラジアン + 3.14159
 			bol = zz角速度ABS_MinMaxを設定(.軌道円半径, .角速度ABSmin, .角速度ABSmax)
-			.現在の角速度 = CSng(IIf(Rnd() > 0.5, -1, 1) * (.角速度ABSmin + Rnd(.角速度ABSmax - .角速度ABSmin)))
+			.現在の角速度 = CSng(IIf(Rnd() > 0.5, -1, 1) * (.角速度ABSmin + Rnd() * (.角速度ABSmax - .角速度ABSmin)))
 			' Keeps the magnitude within 角速度ABSmin to 角速度ABSmax while keeping its sign.
 			bol = zz現在の角速度MinMaxCheck(移動体群(IDX))
 			
@@ -609,7 +610,7 @@ FoundSitaX:
 			Return
 		End If
 		
-		i = 五basCOMgame.Ⅹ数値範囲Int(0, box.Items.Count - 1, box.SelectedIndex + 1)
+		i = 五basCOMgame.Ⅹ数値範囲Int(1, box.Items.Count, box.SelectedIndex + 1)
 		
 		Call pプロパ_1to5_共用_RW(PropIndex, 17320, i)
 	End Sub

@@ -279,9 +279,11 @@ Partial Module 五basCOMgame
             owner.Cursor = New System.Windows.Forms.Cursor(filecur)
             Return True
         Catch ex As Exception
-            MsgBox("カーソルファイル　" & vbCrLf & vbCrLf & filecur & "　を、" & _
-                                                 vbCrLf & vbCrLf & _
-              "このアプリと同じフォルダに入れてください。")
+            If errmsgShow Then
+                MsgBox("カーソルファイル　" & vbCrLf & vbCrLf & filecur & "　を、" & _
+                                                     vbCrLf & vbCrLf & _
+                  "このアプリと同じフォルダに入れてください。")
+            End If
         End Try
         Return False
 
@@ -308,7 +310,7 @@ Partial Module 五basCOMgame
             For i = 1 To 繰り返し数
                 ' Repeats are capped at 100; a count of 0 or less plays nothing yet returns True.
                 If i > 100 Then Exit For
-                My.Computer.Audio.Play(サウンドファイル, IIf(サウンド終了まで待つ, AudioPlayMode.WaitToComplete, AudioPlayMode.Background))
+                My.Computer.Audio.Play(サウンドファイル, IIf(サウンド終了まで待つ Or i < Math.Min(繰り返し数, 100), AudioPlayMode.WaitToComplete, AudioPlayMode.Background))
             Next
             Return True
         Catch ex As Exception
@@ -537,7 +539,7 @@ Partial Module 五basCOMgame
             ' The call writes a null-terminated path into this buffer, so the result is cut at the
             ' first Chr(0).
             Dim wF As String = New String(Chr(0), 255)
-            Dim r As Integer = FindExecutable(rFile, Ⅹフルパス名からファイル名あるいは最後のフォルダ名を得る(rFile), wF)
+            Dim r As Integer = FindExecutable(rFile, System.IO.Path.GetDirectoryName(rFile), wF)
             ' FindExecutable reports success with a value above 32. An associated .bat, .com or
             ' .dll returns "".
             If r > 32 Then

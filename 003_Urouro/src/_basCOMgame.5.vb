@@ -359,7 +359,7 @@ Public Function ⅩImageClear(ByVal img As Image, ByVal ccc As Color) As Boolean
 End Function
 Public Function ⅩImageFileOpen_Copy_Into_OtherImage(ByVal pf As String, ByRef wUserImg As Image) As Boolean
     'ファイルをイメージに開く
-    Dim wImag As Image
+    Dim wImag As Image = Nothing
 
     Try
         ' Image.FromFile keeps the file locked until the image is disposed. That is why the pixels
@@ -375,8 +375,10 @@ Public Function ⅩImageFileOpen_Copy_Into_OtherImage(ByVal pf As String, ByRef 
                 Return True
             End If
         End If
+        If (wImag IsNot Nothing) Then wImag.Dispose()
         Return False
     Catch
+        If (wImag IsNot Nothing) Then wImag.Dispose()
         MsgBox("ERROR in aaウインドウ初期化作成()" & vbCrLf & ErrorToString)
         Return False
     End Try
@@ -569,7 +571,9 @@ Public Function ⅩBmpPctBox明るく暗くする_BitsByteAry(ByVal rwBmp As Bit
 
             '   通常このルーチン、はり（System.intPtr)がNothingとなる場合は無いので、if条件
             If (bppdiv4 > 2) And (a <> IntPtr.Zero) Then
-                Dim rawLen As Integer = rwBmp.Width * rwBmp.Height * bppdiv4
+                Dim strd As Integer = rawrafawt.Stride
+                Dim rowLen As Integer = rwBmp.Width * bppdiv4
+                Dim rawLen As Integer = strd * rwBmp.Height
                 Dim rbytAry((rawLen) - 1) As Byte
 
                 '   Bitmapの画像データをコピーする
@@ -623,6 +627,7 @@ Public Function ⅩBmpPctBox明るく暗くする_BitsByteAry(ByVal rwBmp As Bit
                     rbytAry(i + 1) = CType(vx, Byte)
                     rbytAry(i + 2) = CType(vy, Byte)
                     i += bppdiv4
+                    If (i Mod strd) >= rowLen Then i += strd - (i Mod strd)
                     '場合によっては非常に大きな数が来てしまい、+1があふれる事があるのでUBOUNDが取れなくなる
                 Loop Until i > (rbytAry.Length - 1)    ' Ⅹ文配列の終わりが (i + 1)より上なら抜ける
 

@@ -410,8 +410,9 @@ Partial Module 五basCOMgame
                     gggint = DeleteObject(NewBrshINT)
                 End If
             Next i
+            Return True
         End If
-        Return True
+        Return False
     End Function
     Public Function ⅩInvertRect_WndHandle(ByRef hWnd As IntPtr, ByRef rc As RECT, ByRef DoCall_API32_Validate_UpdateWindow As Boolean) As Integer
         Dim ResultINT As Integer = 0

@@ -24,7 +24,7 @@ Partial Module 五basCOMgame
   Function ⅩクリップボードからpctImageへコピー(ByRef pct As PictureBox, 縦横比率minmax As Single, _
                                           指定縦横最大サイズpxel As Integer, _
                                           指定幅_StrechCopy_Use As Integer, 指定高_StrechCopy_Use As Integer) As Boolean
-    Dim rImg As Image
+    Dim rImg As Image = Nothing
     Dim imgW, imgH As Integer
     Dim ltmpX, ltmpY, lWid, lHi As Integer
 
@@ -58,14 +58,14 @@ Partial Module 五basCOMgame
           gggbol = Ⅹ受けImage全域に_送Imageの選択領域を_Copy(.Image, rImg, 0, 0, rImg.Width, rImg.Height)
         Else
           ' A ratio above 1 fixes the height at the maximum, e.g. maximum 400 and ratio 2 give 200
-          ' x 400. Otherwise the width is fixed and the height is maximum / ratio, so ratio 1
+          ' x 400. Otherwise the width is fixed and the height is maximum * ratio, so ratio 1
           ' gives 400 x 400.
           If 縦横比率minmax > 1 Then
             imgH = 指定縦横最大サイズpxel
             imgW = CInt(指定縦横最大サイズpxel / 縦横比率minmax)
           Else
             imgW = 指定縦横最大サイズpxel
-            imgH = CInt(指定縦横最大サイズpxel / 縦横比率minmax)
+            imgH = CInt(指定縦横最大サイズpxel * 縦横比率minmax)
           End If
           ' Computes a source rectangle with the target's proportions, centred in the clipboard
           ' picture, so only that centred part is passed on.
@@ -79,6 +79,8 @@ Partial Module 五basCOMgame
       Return True
     Catch ex As Exception
       ⅩMsgBox_OK_情報("●ⅩクリップボードからpctImageへコピー() でエラー発生●")
+    Finally
+      If rImg IsNot Nothing Then rImg.Dispose()
     End Try
     Return False
   End Function

@@ -358,7 +358,7 @@ Public Class 五clsCellListBox
     End Function
 
     Friend Function セルの選択状態COPY_OldToNew1_NewToOld2(Index As Int32, SetAll As boolean, old_to_new_1__new_to_old_2 As int32) As Boolean
-        If Not SetAll And Index < 0 Or Index > mセル使用MAX Then Return False
+        If Not SetAll And (Index < 0 Or Index > mセル使用MAX) Then Return False
 
         Dim i As Int32, ｆ As Int32, ｔ As Int32
         If SetAll Then

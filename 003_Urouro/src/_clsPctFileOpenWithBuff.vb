@@ -141,12 +141,12 @@ Friend Class 五clsPctFileOpenWithBuff
 
         Dim i As Integer
 
-        ' A slot counts as a hit only when its stored sizes are above zero; ファイル is compared with
-        ' the stored name.
+        ' A slot counts as a hit only when its stored sizes are above zero; r規定の内蔵画像 when given,
+        ' else ファイル, is compared with the stored name.
         For i = 1 To mAryMax
 
             With mBUFF(i)
-                If .Fname = ファイル _
+                If .Fname = CStr(IIf(r規定の内蔵画像 <> "", r規定の内蔵画像, ファイル)) _
                 And .ImgObj IsNot Nothing _
                 And .FileBmpWD > 0 _
                 And .FileBmpHT > 0 Then
@@ -277,6 +277,7 @@ Friend Class 五clsPctFileOpenWithBuff
                 Img.Dispose()
                 If OK = False Then
                     If .ImgObj IsNot Nothing Then .ImgObj.Dispose()
+                    .ImgObj = Nothing
                     Return ""
                 End If
 

@@ -88,8 +88,8 @@ Class 五clsRandModeZoom
     End Function
     ''' <summary>
     ''' Moves the orbit center in 1-pixel steps until the point lies strictly between half the card
-    ''' size and the area size minus half. Example: half width 30 and a point at 25 leave it at X 31
-    ''' after 6 steps.
+    ''' size and the area size minus half, when that gap exceeds one pixel. Example: half width 30 and
+    ''' a point at 25 leave it at X 31 after 6 steps.
     ''' </summary>
     Private Function zz移動体RECTのサイズ変更と軌道円中心XYの移動調整(ByRef 移動体 As 円弧移動カード, ByRef 比率幅 As Single, ByRef 比率高 As Single, ByRef rc移動範囲幅 As Integer, ByRef rc移動範囲高 As Integer) As Boolean
         '呼び出し元で比率を調査して計算を省略しているので必ず実行したい。しかも比率計算してから来たので、ここでも比率計算する必要はない。
@@ -101,6 +101,7 @@ Class 五clsRandModeZoom
         '
         Do
             移動体.現在の点X = CSng(移動体.軌道円中心X + 移動体.軌道円半径 * Math.Cos(移動体.現在の角ラジアン))
+            If w最右点X - w半体幅 <= 1.0! Then Exit Do
             If 移動体.現在の点X <= w半体幅 Then
                 移動体.軌道円中心X += 1.0!
             ElseIf 移動体.現在の点X >= w最右点X Then
@@ -112,6 +113,7 @@ Class 五clsRandModeZoom
         '
         Do
             移動体.現在の点Y = CSng(移動体.軌道円中心Y - 移動体.軌道円半径 * Math.Sin(移動体.現在の角ラジアン))
+            If w最終行Y - w半体高 <= 1.0! Then Exit Do
             If 移動体.現在の点Y <= w半体高 Then
                 移動体.軌道円中心Y += 1.0!
             ElseIf 移動体.現在の点Y >= w最終行Y Then
@@ -245,7 +247,7 @@ Class 五clsRandModeZoom
                 .軌道円中心Y = CSng(.現在の点Y - .軌道円半径 * Math.Sin(w前回の角ラジアン))
                 .現在の角ラジアン = CSng(w前回の角ラジアン + 3.14159)
                 bol = zz角速度ABS_MinMaxを設定(.軌道円半径, .角速度ABSmin, .角速度ABSmax)
-                .現在の角速度 = CSng(IIf(Rnd() > 0.5, -1, 1) * (.角速度ABSmin + Rnd(.角速度ABSmax - .角速度ABSmin)))
+                .現在の角速度 = CSng(IIf(Rnd() > 0.5, -1, 1) * (.角速度ABSmin + Rnd() * (.角速度ABSmax - .角速度ABSmin)))
                 bol = zz現在の角速度MinMaxCheck(移動体群(IDX))
                 .軌道角速度増減率 = Me.zz角速度の増減率(Rnd() > 0.5)
                 .次の軌道中心変更までの角ラジアンABS = Me.zz次の軌道中心変更までの角ラジアンABSを設定(.軌道円半径)
@@ -526,7 +528,7 @@ Class 五clsRandModeZoom
                         wNewCenterY = CInt(.現在の点Y)
                         wZoomWD = CInt(rZoomWD)
                         wZoomHT = CInt(rZoomHT)
-                        gggint = SetRect(.rc移動体curズーム, CInt(wNewCenterX - rZoomWD / 2.0!), CInt(wNewCenterY - rZoomHT / 2.0!), CInt(rZoomWD), CInt(rZoomHT))
+                        gggint = SetRect(.rc移動体curズーム, CInt(wNewCenterX - rZoomWD / 2.0!), CInt(wNewCenterY - rZoomHT / 2.0!), CInt(wNewCenterX + rZoomWD / 2.0!), CInt(wNewCenterY + rZoomHT / 2.0!))
                         .次の軌道中心変更までの角ラジアンABS = .次の軌道中心変更までの角ラジアンABS - Math.Abs(.現在の角速度)
                         If .次の軌道中心変更までの角ラジアンABS <= 0.0! Then
                             Return Me.zz次の円軌道と関連データーを作成(移動体群(IDX))
@@ -631,7 +633,7 @@ Class 五clsRandModeZoom
     Friend Sub pプロパ_1to5_共用_ListBoxから読出し(ByRef box As ListBox, PropIndex As Integer)
         If box Is Nothing Then Exit Sub
         If PropIndex < 1 Or PropIndex > 6 Then Exit Sub
-        Call pプロパ_1to5_共用_RW(PropIndex, 17320, CStr(Ⅹ数値範囲Int(0, box.Items.Count - 1, box.SelectedIndex + 1)))
+        Call pプロパ_1to5_共用_RW(PropIndex, 17320, CStr(Ⅹ数値範囲Int(1, box.Items.Count, box.SelectedIndex + 1)))
     End Sub
     '
     Private Function pプロパ_1to5_共用_RW(ByRef タイプ As Integer, ByRef プロパコマンド As Integer, Optional ByRef s As String = "",

@@ -66,3 +66,20 @@ Public Class ゲーム中の終了Tests
     End Sub
 
 End Class
+
+Public Class 動きTests
+
+    <Fact>
+    Public Sub カードより狭い場所に縮めても位置合わせが終わる()
+        Dim m As New 五clsRandModeZoom
+        Dim rw, rh As Single, x, y As Integer
+        m.aa移動範囲のサイズ変更(400, 300, rw, rh)
+        m.aa移動体群配列作成(1)
+        m.aa移動体を一つ作成(1, 80, 80)
+        m.aa移動範囲のサイズ変更(20, 60, rw, rh)
+        Dim t As New Threading.Thread(Sub() m.aa移動体のサイズ変更(1, rw, rh, 80, 80, x, y)) With {.IsBackground = True}
+        t.Start()
+        Assert.True(t.Join(5000))
+    End Sub
+
+End Class

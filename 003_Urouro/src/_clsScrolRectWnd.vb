@@ -196,11 +196,11 @@ Public Class 五clsScrolRectWnd
 
                 If Up1Down2 = 1 Then
 
-                    .Value = Math.Min(0, .Value + mRowsVisible)
+                    .Value = Math.Max(0, .Value - mRowsVisible)
 
                 Else
 
-                    .Value = Math.Max(.Maximum - .LargeChange + 1, .Value - mRowsVisible)
+                    .Value = Math.Min(.Maximum - .LargeChange + 1, .Value + mRowsVisible)
 
                 End If
 

@@ -137,11 +137,15 @@ L00: '初回 と リサイズ時の為
 
         ' Keep the bitmap SelectObject returns so it can be selected back before the new one is
         ' deleted at the end.
-        rMemまとめ描画HDC_ImgEditBmp = SelectObject(mまとめ描画HDC, rMemImgEditBmp)
+        If rMemまとめ描画HDC_ImgEditBmp = 0 Then
+            rMemまとめ描画HDC_ImgEditBmp = SelectObject(mまとめ描画HDC, rMemImgEditBmp)
+        End If
         ' Mode 3 is COLORONCOLOR. It is set again on every frame at the top of the loop.
         gggint = SetStretchBltMode(mまとめ描画HDC, 3)
 
-        rMemImgEditBhDC2 = SelectObject(ghDC2, rMemImgEdit_ImgOrgBmp)
+        If rMemImgEditBhDC2 = 0 Then
+            rMemImgEditBhDC2 = SelectObject(ghDC2, rMemImgEdit_ImgOrgBmp)
+        End If
         gggint = SetStretchBltMode(ghDC2, 3)
 
         ' On a resize the cards are not dealt again; drawing resumes with the existing cards.
@@ -540,6 +544,7 @@ Last01: '終了時（　停止の繰り返しでも）の最後
         If rI0 > 0 Then
             mm現在のカード = rI0
         End If
+        Return rI0 > 0
     End Function
 
 

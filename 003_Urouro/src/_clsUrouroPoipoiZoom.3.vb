@@ -380,7 +380,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
                 ' Shifts the target back by half the scaled card size so the card ends fully off
                 ' screen.
                 Dim mvidxW As Integer = CLng(wS * rWD) \ 2
-                Dim mvidxH As Integer = CLng(wS * rWD) \ 2
+                Dim mvidxH As Integer = CLng(wS * rHT) \ 2
 
                 rMoveX = rMoveX - mvidxW
                 rMoveY = rMoveY - mvidxH

@@ -30,6 +30,7 @@ Partial Public Class 五clsUrouroPoipoiZoom
                 Dim br As New SolidBrush(ⅩColor構造体_from_色値(Ⅹ色LONG値(frmMain.p配色データー背景色pct現在のカード)))
                 If Not br Is Nothing Then
                     g.FillRectangle(br, 0, 0, .Image.Width, .Image.Height)
+                    br.Dispose()
                 End If
 
                 Dim HDCTMP As Integer = GetDC(.Image)
@@ -74,10 +75,11 @@ Partial Public Class 五clsUrouroPoipoiZoom
     Private Function zzスピード調整ダミー計算_画面サイズの大小に合わせて() As Integer
         ' This is the ratio of the full HD area to the window area. A 960x540 window gives d = 4,
         ' which is above 1.5, so the loop runs 4^4 = 256 times. A zero area gives Infinity, and
-        ' CInt then throws. CInt also overflows once d passes about 215.
+        ' the loop is then skipped. It is also skipped once d passes about 215.
         Dim d As Double = 1920 * 1080 / mm現在のウインドウ面積
         If d > cズームサイズ倍数MAX Then
             d = d * d * d * d
+            If d > Integer.MaxValue Then d = 0
             ' The bound is fixed when the loop starts, so reassigning d inside the loop does not
             ' change the iteration count.
             For i As Integer = 1 To CInt(d)

@@ -231,13 +231,13 @@ Public Class 四frmHelpWnd
             ' Narrows the full-width digits so Val can read them. For example, "９０％" gives 90.
             zl = StrConv(CStr(lstフォントサイズ.Items(lstフォントサイズ.SelectedIndex)), VbStrConv.Narrow, 0)
             Dim zi As Integer = CInt(Val(zl))
-            zl = StrConv(CStr(zi), VbStrConv.Narrow, 0) & "％"
+            zl = StrConv(CStr(zi), VbStrConv.Narrow, 0) & "%"
             saFL(3) = cfontsizeHED0 & zl & cfontENDCOM
             ' Moves the TABLE size halfway toward 100 with integer division, which truncates
             ' toward zero: 80 gives 80 + 20\2 = 90, 75 gives 87, and 120 gives 120 + (-20)\2 =
             ' 110.
             zi = zi + (100 - zi) \ 2
-            zl = StrConv(CStr(zi), VbStrConv.Narrow, 0) & "％"
+            zl = StrConv(CStr(zi), VbStrConv.Narrow, 0) & "%"
             saFL(4) = cfontsizeHED1 & zl & cfontENDCOM
 
             gggint = ⅩFileTextOpenSave(2, 1, mCSS, saFL, "")

@@ -156,7 +156,7 @@ Public Class 五clsIconShowBox
             Dim s2 As String = UCase(rFile)
             ' Searches by label string if one is given, otherwise by file and index. If both are
             ' empty, 0 is returned on the first pass.
-            For wI = 1 To mShowingMax
+            For wI = 1 To UBound(mIcoData)
                 If (s1 <> "") Then
                     If (s1 = UCase(ⅩIconFileNameIndexConv(1, mCurPath & mIcoData(wI).f, mIcoData(wI).I))) Then
                         Return wI

@@ -103,11 +103,10 @@ Partial Public Class 五clsUrouroPoipoiZoom
             Next i
 
             ' 移動差分を求める
-            WD = (WDMAX - WDMIN)
-            HT = HTMAX - HTMIN
+            WD = Math.Max(1, WDMAX - WDMIN)
+            HT = Math.Max(1, HTMAX - HTMIN)
 
-            ' A drawn outline with zero width or height makes this and both scale factors divide
-            ' by zero.
+            ' A drawn outline with zero width or height is measured as 1 on that axis.
             .基準比率 = HT * r基準の倍数値縦 / (WD * r基準の倍数値横)
             Dim CONT_WD As Single, CONT_HT As Single
             ' The grid is always 0 to 1000. The box size cancels, so this is 1000 / WD. For

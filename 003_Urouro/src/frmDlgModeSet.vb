@@ -52,6 +52,7 @@ Friend Class frmDlgModeSet
     End Sub
     Private Sub frmDlgModeSet_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Disposed
         qqqqq("frmDlgModeSet_Disposed")
+        イベントgAppEventMaker = Nothing
         frmMain.aaスイスイカード型設定Dlg_Load_1_Disposed_2(2, Nothing)
     End Sub
 #End Region

@@ -128,9 +128,11 @@ Public Class frmDlgOptionUrouro
 
         Catch ex As Exception
             ⅩMsgBox_OK_情報("frmDlgColorFontSet_Load()" & gggCR2 & ex.ToString)
+            mLoading = False
+            Return False
         End Try
 
-        ' Also reached after a caught exception, and the result is still True.
+        ' Reached only when no exception was caught.
         mLoading = False
         Return True
     End Function

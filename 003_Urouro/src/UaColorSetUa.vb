@@ -516,6 +516,7 @@ Public Class 五clsColorSetUa
                     .Refresh()
 
                 End If
+                g.Dispose()
 
             End If
         End With
@@ -1593,6 +1594,7 @@ sub4_Moving_to_描画終了:
                         ReleaseDC(0, hdc)
                     End If
                     g.Flush()
+                    g.Dispose()
 
                     hdc = 0
 
@@ -1615,6 +1617,7 @@ sub4_Moving_to_描画終了:
                 If hdc <> 0 Then
                     ReleaseDC(0, hdc)
                 End If
+                g.Dispose()
                 hdc = 0
             End If
 
@@ -1638,6 +1641,7 @@ sub4_Moving_to_描画終了:
 
             End If
             g.Flush()
+            g.Dispose()
         End If
 
         mPCB.Refresh()

@@ -17,6 +17,7 @@ Public Class frmDlgカードショーオプション
     End Function
     Private Sub frmDlgカードショーオプション_Disposed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Disposed
         qqqqq("frmDlgカードショーオプション_Disposed")
+        イベントgAppEventMaker = Nothing
         gooClsCardShow.aaカードショーオプションDlg_Load_1_Disposed_2(2, Nothing)
     End Sub
     Private Sub frmDlgカードショーオプション_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed

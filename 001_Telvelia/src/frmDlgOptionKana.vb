@@ -136,6 +136,7 @@ zzExit:
     Private Sub frmDlgOptionKana_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
 
         qqqqq("frmDlgOptionKana_Disposed")
+        イベントgAppEventMaker = Nothing
 
         gmアプリ固有クラス.aaオプション設定Dlg_Load_1_Disposed_2(2, Nothing)
 

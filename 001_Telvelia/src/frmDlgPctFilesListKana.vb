@@ -257,6 +257,7 @@ Public Class frmDlgPctFilesListKana
 
     Private Sub frmDlgPctFilesListKana_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         qqqqq("frmDlgPctFilesListKana_Disposed")
+        イベントgAppEventMaker = Nothing
     End Sub
     Private Sub mn900閉じる_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mn900閉じる.Click
 

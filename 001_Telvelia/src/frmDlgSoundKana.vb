@@ -54,6 +54,7 @@ Public Class frmDlgSoundKana
     Private Sub frmDlgSoundKana_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
 
         qqqqq("frmDlgSoundKana_Disposed")
+        イベントgAppEventMaker = Nothing
 
         gmアプリ固有クラス.aaサウンド設定Dlg_Load_1_Disposed_2(2, Nothing)
 

@@ -73,6 +73,7 @@ Partial Public Class 四frmDlgスイスイユラユラ
 	End Sub
 	Private Sub 四frmDlgスイスイユラユラ_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Disposed
 		qqqqq("四frmDlgスイスイユラユラ_Disposed")
+		イベントgAppEventMaker = Nothing
 		gmスイスイ共用クラス.aaスイスイユラユラ設定Dlg_Load_1_Disposed_2(2, Nothing)
 	End Sub
     Private Sub mn8suiyula_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mn8suiyula.Click

@@ -118,6 +118,7 @@ FuncEND:
         If Not イベントgAppEventMaker Is Nothing Then
             gggbol = イベントgAppEventMaker.MakeEventフォームの表示消去(Me.mMe_gmDlgID, False)
         End If
+        イベントgAppEventMaker = Nothing
     End Sub
 
     Private Sub m口口口_カードデーターをください(ByRef wIsOK As Boolean, rカード型IDX As Integer, rセル幅 As Integer, rセル高 As Integer, _

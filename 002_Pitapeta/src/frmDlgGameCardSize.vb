@@ -122,6 +122,7 @@ Public Class frmDlgGameCardSize
   Private Sub frmDlgGameCardSize_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
 
     qqqqq("frmDlgGameCardSize_Disposed")
+    イベントgAppEventMaker = Nothing
     gmアプリ固有クラス.aaゲームカードサイズDlg_Load_1_Disposed_2(2, Nothing)
   End Sub
 

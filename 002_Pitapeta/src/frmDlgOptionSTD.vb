@@ -116,6 +116,7 @@ Public Class 四frmDlgOptionSTD
     End Sub
     Private Sub 四frmDlgOptionSTD_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         qqqqq("四frmDlgOptionSTD_Disposed")
+        イベントgAppEventMaker = Nothing
         gmアプリ固有クラス.mn3optオプション設定Dlg_Load_1_Disposed_2(2, Nothing)
     End Sub
 

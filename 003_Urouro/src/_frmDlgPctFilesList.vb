@@ -328,6 +328,7 @@ Show完了:
 
     Private Sub 四frmDlgPctFilesList_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
         qqqqq("四frmDlgPctFilesList_Disposed")
+        イベントgAppEventMaker = Nothing
     End Sub
 
     Private Sub 四frmDlgPctFilesIOList_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load

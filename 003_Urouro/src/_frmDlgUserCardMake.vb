@@ -42,6 +42,7 @@ Public Class 四frmDlgUserCardMake
     Private Sub 四frmDlgUserCardMake_FormClosing(sender As Object, e As FormClosingEventArgs) Handles MyBase.FormClosing
         gggbol = イベントgAppEventMaker.MakeEventフォームの表示消去(cDlgID, False)
         gggint = zzAppIniFileOp(1)
+        イベントgAppEventMaker = Nothing
     End Sub
 
     Private Sub zzリストの作成(ByVal idx As Integer)

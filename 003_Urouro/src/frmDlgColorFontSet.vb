@@ -132,6 +132,7 @@ Public Class frmDlgColorFontSet
     ''' </summary>
     Private Sub frmDlgColorFontSet_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         qqqqq("frmDlgColorFontSet_Disposed")
+        イベントgAppEventMaker = Nothing
         frmMain.aa色とフォントの設定Dlg_Load_1_Disposed_2(2, Nothing)
     End Sub
 

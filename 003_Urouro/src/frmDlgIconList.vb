@@ -117,6 +117,7 @@ Public Class frmDlgIconList
 
         gggint = CInt(zzAppIniFileOp(2))
         gggint = CInt(zzAppIniFileOp(1))
+        イベントgAppEventMaker = Nothing
     End Sub
     '==========================================================================================
 

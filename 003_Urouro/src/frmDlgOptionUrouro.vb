@@ -156,6 +156,7 @@ Public Class frmDlgOptionUrouro
     ''' Code 2 tells the owner the dialog is gone.
     ''' </summary>
     Private Sub frmDlgOptionUrouro_Disposed(sender As Object, e As System.EventArgs) Handles Me.Disposed
+        イベントgAppEventMaker = Nothing
 
         gmアプリ固有クラス.aaウロウロオプション設定Dlg_Load_1_Disposed_2(2, Nothing)
 

@@ -87,6 +87,7 @@ Partial Public Class 四frmDlgSound
 
     Private Sub 四frmDlgSound_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
         qqqqq("四frmDlgSound_Disposed")
+        イベントgAppEventMaker = Nothing
         gmアプリ固有クラス.mn3optサウンド設定Dlg_Load_1_Disposed_2(2, Nothing)
     End Sub
     Private Sub lst音_DragOver(sender As Object, e As DragEventArgs) Handles lst音.DragOver

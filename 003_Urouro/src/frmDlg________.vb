@@ -130,6 +130,7 @@ Public Class frmDlg背景画像ユラユラ
     '*
     '*************************************
     Private Sub frmDlg背景画像ユラユラ_Disposed(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Disposed
+        イベントgAppEventMaker = Nothing
         gmアプリ固有クラス.aa背景画像ユラユラ設定Dlg_Load_1_Disposed_2(2, Nothing) ''☆クラス内にのみ存在している編集用変数をクリアする
     End Sub
 

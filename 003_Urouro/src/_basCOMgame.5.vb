@@ -554,9 +554,9 @@ Public Function ⅩBmpPctBox明るく暗くする_BitsByteAry(ByVal rwBmp As Bit
         '   ロック範囲を指定（ロックするのは描画するビットマップを指定する）
         Dim lockRect As New Rectangle(0, 0, rwBmp.Width, rwBmp.Height)
         '   Bitmapデータにアクセスをロック
-        Dim rawrafawt As BitmapData = rwBmp.LockBits(lockRect, System.Drawing.Imaging.ImageLockMode.ReadWrite, rwBmp.PixelFormat)
+        Dim bmpData As BitmapData = rwBmp.LockBits(lockRect, System.Drawing.Imaging.ImageLockMode.ReadWrite, rwBmp.PixelFormat)
 
-        Dim a As System.IntPtr = rawrafawt.Scan0
+        Dim a As System.IntPtr = bmpData.Scan0
         Dim bppdiv4 As Integer = 0
 
         With rwBmp
@@ -571,7 +571,7 @@ Public Function ⅩBmpPctBox明るく暗くする_BitsByteAry(ByVal rwBmp As Bit
 
             '   通常このルーチン、はり（System.intPtr)がNothingとなる場合は無いので、if条件
             If (bppdiv4 > 2) And (a <> IntPtr.Zero) Then
-                Dim strd As Integer = rawrafawt.Stride
+                Dim strd As Integer = bmpData.Stride
                 Dim rowLen As Integer = rwBmp.Width * bppdiv4
                 Dim rawLen As Integer = strd * rwBmp.Height
                 Dim rbytAry((rawLen) - 1) As Byte
@@ -638,7 +638,7 @@ Public Function ⅩBmpPctBox明るく暗くする_BitsByteAry(ByVal rwBmp As Bit
             End If
 
             'ロックを解除
-            rwBmp.UnlockBits(rawrafawt)
+            rwBmp.UnlockBits(bmpData)
             Return True
         End With
     Catch

@@ -7,9 +7,9 @@ Public Class 五clsAutoGameDo
         ' Every exit path clears this flag again.
         frmMain.mAutoGameDoing = True
 
-        Dim s1x As Integer, s1y As Integer, s2x As Integer, s2y As Integer, s3x As Integer, s3y As Integer
+        Dim sIDX1 As Integer, sIDX2 As Integer, s2x As Integer, s2y As Integer, s3x As Integer, s3y As Integer
 
-        If frmMain.カードを任意に選択し_そのカードの行き先の_リージョン内の_x1y1_x2y2_を提供します(s1x, s2x, s2y, s1y, s3x, s3y) = False Then GoTo GotoError
+        If frmMain.カードを任意に選択し_そのカードの行き先の_リージョン内の_x1y1_x2y2_を提供します(sIDX1, s2x, s2y, sIDX2, s3x, s3y) = False Then GoTo GotoError
 
         Try
 

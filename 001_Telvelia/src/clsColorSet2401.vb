@@ -588,7 +588,7 @@ Public Class 五clsColorSet2401 : Implements IDisposable
 
                     ccc = Color_to_INT(Clr2)
 
-                    If ((ccc <> cLineColor) And (ccc >= 0)) Then
+                    If ((ccc <> cLineColor) And (ccc >= 0)) And Not (rDown1_Move2_Up3 = 3 And ⅩRect内にXY座標がある(X, Y, mRects(0))) Then
 
                         ccc = MouseEvent_SUB(rDown1_Move2_Up3, X, Y, ccc)
                         ' Press and move return the picked color here. A release falls through

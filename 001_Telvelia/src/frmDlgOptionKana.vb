@@ -112,7 +112,7 @@ zzExit:
 
     Private Sub frmDlgOptionKana_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
-        o色見本.Dispose()
+        If o色見本 IsNot Nothing Then o色見本.Dispose()
 
         If Me.Visible Then
             gggint = zzAppIniFileOp(2)

@@ -149,7 +149,6 @@ Public Class frmDlgPctFilesListKana
                 End If
             Catch
                 MsgBox("ERROR in aaウインドウ初期化作成()" & vbCrLf & ErrorToString())
-                Return False
             End Try
         End If
 
@@ -1223,7 +1222,7 @@ Public Class frmDlgPctFilesListKana
 
             wD = mListMax - NowCnt
             If wD < UBound(mFiles) Then
-                ReDim Preserve mFiles(i)
+                ReDim Preserve mFiles(wD)
                 MsgBox("選択ファイルの数が多いので、" & gggCR2 &
                        "現在のリストに全てのファイルは登録できません。" & gggCR2 &
                         IIf(mListMax < c画像庫最大画数, "リストのサイズを大きくできれば、さらに登録できます。", "リストは現在の登録数サイズ以上に拡張できません。"), MsgBoxStyle.Information, "一部の選択ファイルは登録できません"
@@ -1304,7 +1303,7 @@ Public Class frmDlgPctFilesListKana
                                     End If
                                     wU = wU + 1
                                 Else
-                                    wSetIDX = NowCnt + i
+                                    wSetIDX = NowCnt + wDoneCnt + 1
                                     mファイル群の名前配列(wSetIDX) = wImgStr
                                 End If
                                 If wSetIDX > 0 Then

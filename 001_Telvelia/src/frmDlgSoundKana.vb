@@ -428,7 +428,7 @@ Public Class frmDlgSoundKana
                     Me.Refresh()
 
                     If Ⅹファイルは存在(ff, "") Then
-                        My.Computer.Audio.Play(ff, AudioPlayMode.WaitToComplete)
+                        Try : My.Computer.Audio.Play(ff, AudioPlayMode.WaitToComplete) : Catch ex As Exception : MsgBox(ff & gggCR2 & ex.Message) : End Try
                     Else
                         MsgBox(ff & gggCR2 & "このファイルは存在しません")
                     End If

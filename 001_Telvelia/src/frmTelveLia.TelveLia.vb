@@ -58,7 +58,7 @@ Partial Public Class ClsTelveLia
                         gggbol = Ⅹサイズ計算_受けに合わせて_送りをトリミング(wImgW, wImgH, wBMP.Width, wBMP.Height, wSrcX, wSrcY, wSrcW, wSrcH)
                         gggint = StretchBlt(wHDC, wImgW, 0, wImgW, wImgH, wHDCsrc, wSrcX, wSrcY, wSrcW, wSrcH, SRCCOPY)
                         If gggint Then   '枠サイズ調整
-                            Dim wBLACKbrush As Integer = GetStockObject(0)
+                            Dim wBLACKbrush As Integer = GetStockObject(BLACK_BRUSH)
                             If wBLACKbrush Then
                                 If mRGN外枠 Then
                                     If SelectClipRgn(wHDC, mRGN外枠) Then
@@ -76,7 +76,7 @@ Partial Public Class ClsTelveLia
                             Dim wWHITEbrush As Integer
                             Dim wFRW As Integer = zz外枠幅実寸()
                             If wFRW > 0 Then
-                                wWHITEbrush = CreateSolidBrush(255)
+                                wWHITEbrush = CreateSolidBrush(&HFFFFFF)
                                 If wWHITEbrush Then
                                     gggint = FrameRgn(wHDC, mRGN描画, wWHITEbrush, wFRW, wFRW)
                                     gggint = DeleteObject(wWHITEbrush)
@@ -144,6 +144,7 @@ ExitSUb:
 
                         gggbol = Ⅹフォント描画_FromGDI(hdc, mスイスイフォントハンドル, wCardField, .文字, .文字色)
                     End With
+                    Call DeleteObject(wRGN)
                 End If
             Case 3
                 If mスイスイフォントハンドル Then Call DeleteObject(mスイスイフォントハンドル)

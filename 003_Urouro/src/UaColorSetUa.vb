@@ -699,6 +699,8 @@ Public Class 五clsColorSetUa
                 If c = cLineColor Or c < 0 Then GoTo sub4_Moving_to_Up
             End With
 
+            ' A release inside the grid is picked once, below, from the cell position.
+            If rDown1_Move2_Up3 = 3 AndAlso ⅩRect内にXY座標がある(X, Y, mRects(0)) Then GoTo sub4_Moving_to_Up
             c = MouseEvent_SUB(rDown1_Move2_Up3, X, Y, c)
             If rDown1_Move2_Up3 <> 3 Then
                 Return c

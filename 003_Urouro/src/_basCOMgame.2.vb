@@ -376,6 +376,7 @@ Partial Module 五basCOMgame
                     mmmmmm_cならFormサイズ変更中 = False
                     ⅩFormSizeSetByControlSize = 3
                 Else
+                    ⅩFormSizeSetByControlSize = 4
                     If MsgBox_Show_WindowSizeOver Then
                         MsgBox("""" & f.Name & """" & "  Window Size Over !!")
                     End If

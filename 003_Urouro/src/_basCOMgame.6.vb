@@ -471,9 +471,9 @@ Partial Module 五basCOMgame
             End If
             If uh Then
                 Dim bmpIcon As Icon
-                ' Icon.FromHandle does not take ownership of the handle, so the handle is
-                ' destroyed separately after the Icon is disposed.
-                bmpIcon = System.Drawing.Icon.FromHandle(uh)
+                ' The Icon made from the handle does not own it, so the handle is destroyed
+                ' separately after the Icon is disposed.
+                bmpIcon = IconFromHicon(uh)
                 Call g.DrawIcon(bmpIcon, x, y)
                 Call bmpIcon.Dispose()
                 gggint = DestroyIcon(uh)

@@ -277,7 +277,7 @@ Public Class 四frmDlgPctFilesList
                     End With
                 End If
             Catch ex As Exception
-                MsgBox("ERROR in aaウインドウ初期化作成()" & vbCrLf & ErrorToString()) : Return False
+                MsgBox("ERROR in aaウインドウ初期化作成()" & vbCrLf & ErrorToString())
             End Try
         End If
 
@@ -562,7 +562,7 @@ FrmClosing_Done:
             iOut = mListMax - wCurRegCount
             If iOut < UBound(wAdds) Then
                 '空きの数より選択されたファイル数が多い場合
-                ReDim Preserve wAdds(iDoble)
+                ReDim Preserve wAdds(iOut)
                 Dim wErrWords As String = IIf(mListMax < c画像庫最大画数, "リストのサイズを大きくできれば、さらに登録できます。", "リストは現在の登録数サイズ以上に拡張できません。")
                 MsgBox("選択ファイルの数が多いので、" & gggCR2 & "現在のリストに全てのファイルは登録できません。" & gggCR2 & wErrWords, MsgBoxStyle.Information, "一部の選択ファイルは登録できません")
             End If
@@ -637,7 +637,7 @@ IsSelected:
                         End If
                         wIdxS += 1
                     Else 'ずらさないで空き位置に追加 ■複数ファイルが選択された
-                        iSpaceCnt = wCurRegCount + iDoble : mファイル群の名前配列(iSpaceCnt) = wRetFile
+                        iSpaceCnt = wCurRegCount + zz複数ファイル画像をリストに追加 + 1 : mファイル群の名前配列(iSpaceCnt) = wRetFile
                     End If
                     If iSpaceCnt > 0 Then Call zzリストの一セルに描画(pctFileList, "@usecur@", iSpaceCnt, mFileRects, mListItemWDHT, True)
 

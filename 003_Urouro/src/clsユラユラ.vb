@@ -302,7 +302,7 @@ Public Class 五clsユラユラ
                         配置idx = 0
                     Case 2
                         配置idx = 20
-                    Case 4
+                    Case 3
                         配置idx = 30
                     Case 5
                         配置idx = 50
@@ -388,7 +388,7 @@ Public Class 五clsユラユラ
                         配置idx = 0
                     Case 2
                         配置idx = 5
-                    Case 4
+                    Case 3
                         配置idx = 8
                     Case 5
                         配置idx = 20

@@ -532,7 +532,7 @@ Public Class frmDlgIconList
     Private Function zzPctDragIcoCur_COM(op As Integer, ISpicoCur As Boolean, pct As PictureBox, sender As Object, e As MouseEventArgs) As Boolean
 
         Dim rr As Boolean = True
-        mListDropPos = 0
+        If op <> 2 Then mListDropPos = 0
         Select Case op
             Case 1  'pctDrage.MouseDown
 

@@ -309,7 +309,7 @@ Partial Public Class 四frmDlgSound
             Me.Refresh() '.refresh()はすぐに反映するけどUpdateあballは反映の余裕を与える
 
             If Ⅹファイルは存在(ff, ".wav") Then
-                My.Computer.Audio.Play(ff, AudioPlayMode.WaitToComplete)
+                Try : My.Computer.Audio.Play(ff, AudioPlayMode.WaitToComplete) : Catch ex As Exception : MsgBox(ff & gggCR2 & ex.Message) : End Try
             Else
                 MsgBox(ff & gggCR2 & "このファイルは存在しません")
             End If

@@ -154,6 +154,47 @@ Public Class 操作Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ユラユラのズームと移動は段階が上がるほど大きい()
+        Using u As New Telvelia起動
+            Dim y = u.f.ooユラユラ
+            Dim zoom As New List(Of Integer), move As New List(Of Integer)
+            For i As Integer = 1 To 6
+                y.p画像のズーム比率_RW(17350, CStr(i)) : zoom.Add(CInt(y.p画像のズーム比率_RW(6987452)))
+                y.p画像の移動比率_RW(17350, CStr(i)) : move.Add(CInt(y.p画像の移動比率_RW(6987452)))
+            Next
+            Assert.Equal(zoom.OrderBy(Function(v) v), zoom)
+            Assert.Equal(move.OrderBy(Function(v) v), move)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 読めないリスト画像があってもカード用ファイルのリストは使用中の画像を示す()
+        読めないリスト画像で("カード用ファイルを設定",
+                      Sub()
+                          Using u As New Telvelia起動
+                              Dim framed As Boolean = False
+                              Dim t As New Timer With {.Interval = 300}
+                              AddHandler t.Tick, Sub()
+                                                     t.Stop()
+                                                     Dim dlg = Application.OpenForms.OfType(Of frmDlgPctFilesListKana)().Single()
+                                                     framed = 使用中の画像に枠がある(dlg)
+                                                     dlg.mn900閉じる.PerformClick()
+                                                 End Sub
+                              t.Start()
+                              u.f.mn1gameカード用ファイルを設定.PerformClick()
+                              Assert.True(framed)
+                          End Using
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub カード用ファイルの複数登録は読めないファイルを詰め_空きの数までを入れる()
+        Using u As New Telvelia起動
+            複数登録で読めないファイルを詰め_空きの数までを入れる(u.ゲーム.DlgFileカード用)
+        End Using
+    End Sub
+
 End Class
 
 Public Class カードショー順序Tests

@@ -113,4 +113,79 @@ Public Class 操作Tests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ゲーム用ファイルの複数登録は読めないファイルを詰め_空きの数までを入れる()
+        Using u As New Urouro起動
+            複数登録で読めないファイルを詰め_空きの数までを入れる(u.ゲーム.DlgFileゲーム用)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub 読めないリスト画像があっても画像ファイルのリストは使用中の画像を示す()
+        読めないリスト画像で("ゲーム背景画像ファイルを設定",
+                      Sub()
+                          Using u As New Urouro起動
+                              u.f.mn5背景画像のファイルを設定.PerformClick()
+                              Assert.True(u.ゲーム.DlgFileゲーム用.Visible)
+                              Assert.True(使用中の画像に枠がある(u.ゲーム.DlgFileゲーム用))
+                              u.ゲーム.DlgFileゲーム用.Close()
+                          End Using
+                      End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub 色の表を一度クリックすると色は一度だけ決まる()
+        Using u As New Urouro起動
+            u.f.mn3opt色とフォントの設定.PerformClick()
+            Dim dlg = Application.OpenForms.OfType(Of frmDlgColorFontSet)().Single()
+            Dim fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim box = CType(GetType(frmDlgColorFontSet).GetProperty("o色見本", fl).GetValue(dlg), 五clsColorSetUa)
+            Dim pcb = CType(GetType(五clsColorSetUa).GetProperty("mPCB", fl).GetValue(box), PictureBox)
+            Dim grid As 五basCOMgame.RECT = CType(GetType(五clsColorSetUa).GetField("mRects", fl).GetValue(box), 五basCOMgame.RECT())(0)
+            Dim picked As Integer = 0
+            AddHandler box.OnCboxMainColorChanged, Sub(main, cur, mode, up) If up Then picked += 1
+            Dim e As New MouseEventArgs(MouseButtons.Left, 1, (grid.lll + grid.rrr) \ 2, (grid.ttt + grid.bbb) \ 2, 0)
+            GetType(Control).GetMethod("OnMouseDown", fl).Invoke(pcb, {e})
+            GetType(Control).GetMethod("OnMouseUp", fl).Invoke(pcb, {e})
+            Assert.Equal(1, picked)
+            dlg.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub アイコンを一覧に落として置き換えを選ぶとその場所に入る()
+        Dim ico As String = IO.Path.Combine(IO.Path.GetTempPath(), "urouro_red.ico")
+        Using b As New Bitmap(32, 32)
+            Using g = Graphics.FromImage(b) : g.Clear(Color.Red) : End Using
+            Using i = Icon.FromHandle(b.GetHicon()), st = IO.File.Create(ico)
+                i.Save(st)
+            End Using
+        End Using
+        Using u As New Urouro起動
+            Dim placed As Color
+            Dim t As New Timer With {.Interval = 300}
+            AddHandler t.Tick, Sub()
+                                   t.Stop()
+                                   Dim dlg = u.f.アイコン設定Dlg
+                                   Dim fl = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                                   GetType(frmDlgIconList).GetMethod("zListNewSetDoEvent", fl).Invoke(dlg, {IO.Path.GetTempPath(), New String() {"", "urouro_red.ico"}})
+                                   Dim cell As 五basCOMgame.RECT = CType(GetType(frmDlgIconList).GetField("mLists", fl).GetValue(dlg), 五basCOMgame.RECT())(3)
+                                   Dim border As Integer = (dlg.pctREF.Width - dlg.pctREF.ClientSize.Width) \ 2
+                                   Dim dx As Integer = dlg.pctREF.Left + border + (cell.lll + cell.rrr) \ 2 - (dlg.picoCur.Left + dlg.picoCur.Width \ 2)
+                                   Dim dy As Integer = dlg.pctREF.Top + border + (cell.ttt + cell.bbb) \ 2 - (dlg.picoCur.Top + dlg.picoCur.Height \ 2)
+                                   Dim mouse = Sub(ev As String, x As Integer, y As Integer) GetType(frmDlgIconList).GetMethod("picoCur_" & ev, fl).Invoke(dlg, {dlg.picoCur, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0)})
+                                   mouse("MouseDown", 0, 0)
+                                   mouse("MouseMove", dx, dy)
+                                   mouse("MouseUp", dx, dy)
+                                   mouse("MouseMove", dx + 2, dy + 2) ' on the way to the popup menu
+                                   dlg.popicoこの位置のアイコンを置き換える.PerformClick()
+                                   placed = CType(dlg.pctREF.Image, Bitmap).GetPixel((cell.lll + cell.rrr) \ 2, (cell.ttt + cell.bbb) \ 2)
+                                   dlg.Close()
+                               End Sub
+            t.Start()
+            u.f.mn3optアイコンモードのアイコン設定.PerformClick()
+            Assert.Equal(Color.Red.ToArgb(), placed.ToArgb())
+        End Using
+    End Sub
+
 End Class
